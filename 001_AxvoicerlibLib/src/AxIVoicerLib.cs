@@ -1,0 +1,102 @@
+namespace AxvoicerlibLib
+{
+    /// <summary>
+    /// Each delegate here pairs with an event-argument class of the same name minus "Handler";
+    /// renaming either side breaks every handler that subscribes to that event.
+    /// </summary>
+    public delegate void _DvoicerlibEvents_OnErrorNodeConfigEventHandler(object sender, _DvoicerlibEvents_OnErrorNodeConfigEvent e);
+
+    /// <summary>
+    /// All handlers share the (object sender, args) shape, so one method can serve several events
+    /// if it only reads sender and treats the args by their own type.
+    /// </summary>
+    public delegate void _DvoicerlibEvents_OnFaxDetectedEventHandler(object sender, _DvoicerlibEvents_OnFaxDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnFlashDetectedEventHandler(object sender, _DvoicerlibEvents_OnFlashDetectedEvent e);
+
+    /// <summary>
+    /// GSM events carry separate argument types even when they look alike, so a handler written for
+    /// one GSM event cannot be attached to another without a matching delegate.
+    /// </summary>
+    public delegate void _DvoicerlibEvents_OnGSMErrorEventHandler(object sender, _DvoicerlibEvents_OnGSMErrorEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMMemoryEventHandler(object sender, _DvoicerlibEvents_OnGSMMemoryEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMMemoryFullEventHandler(object sender, _DvoicerlibEvents_OnGSMMemoryFullEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMMessageEventHandler(object sender, _DvoicerlibEvents_OnGSMMessageEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMOtherCallEventHandler(object sender, _DvoicerlibEvents_OnGSMOtherCallEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMReadyEventHandler(object sender, _DvoicerlibEvents_OnGSMReadyEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMReturnOKEventHandler(object sender, _DvoicerlibEvents_OnGSMReturnOKEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMSIMEventHandler(object sender, _DvoicerlibEvents_OnGSMSIMEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMSMSConfirmationEventHandler(object sender, _DvoicerlibEvents_OnGSMSMSConfirmationEvent e);
+
+    /// <summary>
+    /// Received and sent SMS use distinct delegates, letting a subscriber listen for incoming
+    /// messages without also being called for its own outgoing ones.
+    /// </summary>
+    public delegate void _DvoicerlibEvents_OnGSMSMSReceivedEventHandler(object sender, _DvoicerlibEvents_OnGSMSMSReceivedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMSMSSentEventHandler(object sender, _DvoicerlibEvents_OnGSMSMSSentEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMSignalQualityEventHandler(object sender, _DvoicerlibEvents_OnGSMSignalQualityEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMTimeoutEventHandler(object sender, _DvoicerlibEvents_OnGSMTimeoutEvent e);
+
+    public delegate void _DvoicerlibEvents_OnGSMUSSDReceivedEventHandler(object sender, _DvoicerlibEvents_OnGSMUSSDReceivedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnISDNErrorEventHandler(object sender, _DvoicerlibEvents_OnISDNErrorEvent e);
+
+    public delegate void _DvoicerlibEvents_OnInfoReceivedEventHandler(object sender, _DvoicerlibEvents_OnInfoReceivedEvent e);
+
+    /// <summary>
+    /// Line-off and line-ready are separate delegates, so code tracking line state must subscribe
+    /// to both to see every transition.
+    /// </summary>
+    public delegate void _DvoicerlibEvents_OnLineOffEventHandler(object sender, _DvoicerlibEvents_OnLineOffEvent e);
+
+    public delegate void _DvoicerlibEvents_OnLineReadyEventHandler(object sender, _DvoicerlibEvents_OnLineReadyEvent e);
+
+    public delegate void _DvoicerlibEvents_OnLoggerEventEventHandler(object sender, _DvoicerlibEvents_OnLoggerEventEvent e);
+
+    public delegate void _DvoicerlibEvents_OnMailBoxDetectedEventHandler(object sender, _DvoicerlibEvents_OnMailBoxDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnMenuEventHandler(object sender, _DvoicerlibEvents_OnMenuEvent e);
+
+    public delegate void _DvoicerlibEvents_OnNameIDEventHandler(object sender, _DvoicerlibEvents_OnNameIDEvent e);
+
+    /// <summary>
+    /// Playback and recording each have start and stop delegates; a handler that pairs them must be
+    /// attached to both events to keep its state consistent.
+    /// </summary>
+    public delegate void _DvoicerlibEvents_OnPlayStartEventHandler(object sender, _DvoicerlibEvents_OnPlayStartEvent e);
+
+    public delegate void _DvoicerlibEvents_OnPlayStopEventHandler(object sender, _DvoicerlibEvents_OnPlayStopEvent e);
+
+    public delegate void _DvoicerlibEvents_OnPromptEventHandler(object sender, _DvoicerlibEvents_OnPromptEvent e);
+
+    public delegate void _DvoicerlibEvents_OnR2ReceivedEventHandler(object sender, _DvoicerlibEvents_OnR2ReceivedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnRecordingEventHandler(object sender, _DvoicerlibEvents_OnRecordingEvent e);
+
+    public delegate void _DvoicerlibEvents_OnRecordStartEventHandler(object sender, _DvoicerlibEvents_OnRecordStartEvent e);
+
+    public delegate void _DvoicerlibEvents_OnRecordStopEventHandler(object sender, _DvoicerlibEvents_OnRecordStopEvent e);
+
+    public delegate void _DvoicerlibEvents_OnReverseChargingEventHandler(object sender, _DvoicerlibEvents_OnReverseChargingEvent e);
+
+    public delegate void _DvoicerlibEvents_OnRingDetectedEventHandler(object sender, _DvoicerlibEvents_OnRingDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnSilenceDetectedEventHandler(object sender, _DvoicerlibEvents_OnSilenceDetectedEvent e);
+
+    /// <summary>
+    /// Text is the last delegate in this set; new event signatures follow the same naming and
+    /// parameter pattern.
+    /// </summary>
+    public delegate void _DvoicerlibEvents_OnTextEventHandler(object sender, _DvoicerlibEvents_OnTextEvent e);
+}

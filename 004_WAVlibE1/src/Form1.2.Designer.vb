@@ -1,0 +1,62 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbPrincipal As System.Windows.Forms.TabControl
+    Friend WithEvents tbInicializacao As System.Windows.Forms.TabPage
+    Friend WithEvents lblDescricaoErro As System.Windows.Forms.Label
+    Friend WithEvents lblRetornoVoicerlib As System.Windows.Forms.Label
+    Friend WithEvents tbConfiguracoes As System.Windows.Forms.TabPage
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblAplicarConf As System.Windows.Forms.Label
+    Friend WithEvents tbMonitoracao As System.Windows.Forms.TabPage
+    Friend WithEvents btnMonitorarSinalizacaoR2 As System.Windows.Forms.Button
+    Friend WithEvents btnLimpaLog As System.Windows.Forms.Button
+    Friend WithEvents memStatus As System.Windows.Forms.RichTextBox
+    Friend WithEvents cbSpan As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents gpbTipoAlarme As System.Windows.Forms.GroupBox
+    Friend WithEvents lblSYNC As System.Windows.Forms.Label
+    Friend WithEvents lblMFSYNC As System.Windows.Forms.Label
+    Friend WithEvents lblCRC4SYNC As System.Windows.Forms.Label
+    Friend WithEvents lblAIS16S As System.Windows.Forms.Label
+    Friend WithEvents lblAISS As System.Windows.Forms.Label
+    Friend WithEvents lblRAIS As System.Windows.Forms.Label
+    Friend WithEvents lblRSLIP As System.Windows.Forms.Label
+    Friend WithEvents cbPlaca As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents memCardInfo As System.Windows.Forms.RichTextBox
+    Friend WithEvents cbFormatoDeAudio As System.Windows.Forms.ComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents btnProcuraArqGrav As System.Windows.Forms.Button
+    Friend WithEvents btnPararReproducao As System.Windows.Forms.Button
+    Friend WithEvents btnReproduzir As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtCaminhoGravacao As System.Windows.Forms.TextBox
+    Friend WithEvents btnPararGravacao As System.Windows.Forms.Button
+    Friend WithEvents btnGravar As System.Windows.Forms.Button
+    Friend WithEvents btnDiscar As System.Windows.Forms.Button
+    Friend WithEvents txtNumero As System.Windows.Forms.TextBox
+    Friend WithEvents btnDesligar As System.Windows.Forms.Button
+    Friend WithEvents btnAtender As System.Windows.Forms.Button
+    Friend WithEvents txtCanal As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents vlib As AxvoicerlibLib.Axvoicerlib
+    Friend WithEvents OpenFileDialogArquivoAudio As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents TmrLabel As System.Windows.Forms.Timer
+    Friend WithEvents tmrInicializacao As System.Windows.Forms.Timer
+    Friend WithEvents ShapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents spLoss As Microsoft.VisualBasic.PowerPacks.OvalShape
+    Friend WithEvents spAlarme As Microsoft.VisualBasic.PowerPacks.OvalShape
+    Friend WithEvents lblSinal As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lblAlarmeLoss As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtIdentificacao As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblNome As System.Windows.Forms.Label
+    Friend WithEvents txtNome As System.Windows.Forms.TextBox
+    Friend WithEvents gpbProtocolo As System.Windows.Forms.GroupBox
+    Friend WithEvents rbISDN As System.Windows.Forms.RadioButton
+    Friend WithEvents rbR2 As System.Windows.Forms.RadioButton
+
+End Class

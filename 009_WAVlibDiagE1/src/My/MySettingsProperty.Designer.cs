@@ -1,0 +1,21 @@
+namespace WAVlibDiagE1.My
+{
+    using Microsoft.VisualBasic;
+    using Microsoft.VisualBasic.CompilerServices;
+    using System.CodeDom.Compiler;
+    using System.ComponentModel.Design;
+    using System.Diagnostics;
+
+    [HideModuleName, StandardModule, DebuggerNonUserCode]
+    internal sealed class MySettingsProperty
+    {
+        [HelpKeyword("My.Settings")]
+        internal static MySettings Settings
+        {
+            get
+            {
+                return MySettings.Default;
+            }
+        }
+    }
+}
