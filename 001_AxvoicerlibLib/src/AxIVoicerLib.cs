@@ -99,4 +99,46 @@ namespace AxvoicerlibLib
     /// parameter pattern.
     /// </summary>
     public delegate void _DvoicerlibEvents_OnTextEventHandler(object sender, _DvoicerlibEvents_OnTextEvent e);
+
+    public delegate void _DvoicerlibEvents_OnAfterDialEventHandler(object sender, _DvoicerlibEvents_OnAfterDialEvent e);
+
+    public delegate void _DvoicerlibEvents_OnAfterFlashEventHandler(object sender, _DvoicerlibEvents_OnAfterFlashEvent e);
+
+    public delegate void _DvoicerlibEvents_OnAfterHangUpEventHandler(object sender, _DvoicerlibEvents_OnAfterHangUpEvent e);
+
+    public delegate void _DvoicerlibEvents_OnAfterMakeCallEventHandler(object sender, _DvoicerlibEvents_OnAfterMakeCallEvent e);
+
+    public delegate void _DvoicerlibEvents_OnAfterPickupEventHandler(object sender, _DvoicerlibEvents_OnAfterPickupEvent e);
+
+    public delegate void _DvoicerlibEvents_OnAnswerDetectedEventHandler(object sender, _DvoicerlibEvents_OnAnswerDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnAudioSignalDetectedEventHandler(object sender, _DvoicerlibEvents_OnAudioSignalDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnBusyDetectedEventHandler(object sender, _DvoicerlibEvents_OnBusyDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnCallProgressTimeoutEventHandler(object sender, _DvoicerlibEvents_OnCallProgressTimeoutEvent e);
+
+    public delegate void _DvoicerlibEvents_OnCallStateChangeEventHandler(object sender, _DvoicerlibEvents_OnCallStateChangeEvent e);
+
+    public delegate void _DvoicerlibEvents_OnCallerIDEventHandler(object sender, _DvoicerlibEvents_OnCallerIDEvent e);
+
+    public delegate void _DvoicerlibEvents_OnCallingEventHandler(object sender, _DvoicerlibEvents_OnCallingEvent e);
+
+    public delegate void _DvoicerlibEvents_OnChannelEventHandler(object sender, _DvoicerlibEvents_OnChannelEvent e);
+
+    public delegate void _DvoicerlibEvents_OnDialToneDetectedEventHandler(object sender, _DvoicerlibEvents_OnDialToneDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnDigitDetectedEventHandler(object sender, _DvoicerlibEvents_OnDigitDetectedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnDigitsReceivedEventHandler(object sender, _DvoicerlibEvents_OnDigitsReceivedEvent e);
+
+    public delegate void _DvoicerlibEvents_OnE1AlarmEventHandler(object sender, _DvoicerlibEvents_OnE1AlarmEvent e);
+
+    public delegate void _DvoicerlibEvents_OnE1FramerResponseEventHandler(object sender, _DvoicerlibEvents_OnE1FramerResponseEvent e);
+
+    public delegate void _DvoicerlibEvents_OnE1GroupBEventHandler(object sender, _DvoicerlibEvents_OnE1GroupBEvent e);
+
+    public delegate void _DvoicerlibEvents_OnE1StateChangeEventHandler(object sender, _DvoicerlibEvents_OnE1StateChangeEvent e);
+
+    public delegate void _DvoicerlibEvents_OnErrorDetectedEventHandler(object sender, _DvoicerlibEvents_OnErrorDetectedEvent e);
 }
