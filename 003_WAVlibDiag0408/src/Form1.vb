@@ -1257,7 +1257,7 @@ Partial Public Class Form1
 
 #Region "PGBPropriedadesEspeciais"
 
-    Private Sub txtSensPulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensPulso.Click
+    Private Sub txtSensPulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensPulso.Click, txtSensPulso.ValueChanged
 
         Dim nRet, nPorta As Short
 
@@ -1265,9 +1265,7 @@ Partial Public Class Form1
 
             For nPorta = nCanalInicial To nCanalFinal
 
-                ' txtSensPulso.Text is passed as a string and converted implicitly by Visual
-                ' Basic.
-                nRet = vlib.EnablePulseDetection(nPorta, txtSensPulso.Text)
+                nRet = vlib.EnablePulseDetection(nPorta, txtSensPulso.Value)
 
                 If nRet <> 0 Then
                     MostraStatus(nPorta, "Erro ao alterar a sensibilidade de pulso." & "nRet " & nRet.ToString)
@@ -1283,7 +1281,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.Click
+    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.Click, txtLimiarSilencio.ValueChanged
 
         Dim nRet, nPorta As Short
 
@@ -1291,8 +1289,7 @@ Partial Public Class Form1
 
             For nPorta = nCanalInicial To nCanalFinal
 
-                ' As above, the text is converted implicitly to the threshold value.
-                nRet = vlib.SetSilenceThreshold(nPorta, txtLimiarSilencio.Text)
+                nRet = vlib.SetSilenceThreshold(nPorta, txtLimiarSilencio.Value)
 
                 If nRet <> 0 Then
                     MostraStatus(nPorta, "Erro ao setar limiar para detecção de atendimento." & "nRet " & nRet.ToString)
@@ -1310,14 +1307,14 @@ Partial Public Class Form1
 
 #Region "PGBComandosDeAudio"
 
-    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.Click
+    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.Click, txtGanhoGravacao.ValueChanged
         Dim nRet As Short
         If (vlib.DriverEnabled) Then
-            nRet = vlib.SetRecordGain(nPortaEmUso, Convert.ToInt16(txtGanhoGravacao.Text))
+            nRet = vlib.SetRecordGain(nPortaEmUso, Convert.ToInt16(txtGanhoGravacao.Value))
             If nRet <> 0 Then
                 MostraStatus(nPortaEmUso, "Erro ao setar 'Ganho de Gravacao'." & "nRet " & nRet.ToString)
             Else
-                MostraStatus(nPortaEmUso, "Ganho de gravação alterado para " & txtGanhoGravacao.Text)
+                MostraStatus(nPortaEmUso, "Ganho de gravação alterado para " & txtGanhoGravacao.Value)
             End If
         Else
             MostraStatus(0, "ATENÇÃO: O Driver Não Está Inicializado")
@@ -1344,7 +1341,7 @@ Partial Public Class Form1
     ''' stopped on the old port first, then monitoring restarts on the new one, so only one port is
     ''' monitored.
     ''' </summary>
-    Private Sub txtCanal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.Click
+    Private Sub txtCanal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.Click, txtCanal.ValueChanged
 
         Dim nRet As Short
 
@@ -1379,7 +1376,7 @@ Partial Public Class Form1
 
         ' The new port is clamped to the control bounds set at driver start,
         ' nCanalInicial..nCanalFinal.
-        nPortaEmUso = Convert.ToInt16(txtCanal.Text)
+        nPortaEmUso = Convert.ToInt16(txtCanal.Value)
 
         ' Avaliação dos limites
         If nPortaEmUso < txtCanal.Minimum Then

@@ -1,0 +1,56 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The forms, the control and the board's events live on one thread for the whole run, as in a
+''' program: each test body runs there, and Pump lets the board's posted events arrive.
+''' </summary>
+Public Module Ui
+    Private ReadOnly trabalho As New BlockingCollection(Of Action)
+    Private ReadOnly thread As Thread = IniciaThread()
+
+    Private Function IniciaThread() As Thread
+        Dim t As New Thread(Sub()
+                                For Each acao In trabalho.GetConsumingEnumerable()
+                                    acao()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    Public Sub Run(ByVal corpo As Action)
+        Dim erro As Exception = Nothing
+        Using feito As New ManualResetEventSlim
+            trabalho.Add(Sub()
+                             Try
+                                 corpo()
+                             Catch ex As Exception
+                                 erro = ex
+                             End Try
+                             feito.Set()
+                         End Sub)
+            feito.Wait()
+        End Using
+        If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
+    End Sub
+
+    ''' <summary>Pumps the form's messages until the condition holds (at most 5 s).</summary>
+    Public Function Pump(ByVal condicao As Func(Of Boolean)) As Boolean
+        Dim limite = DateTime.Now.AddSeconds(5)
+        Do Until condicao() OrElse DateTime.Now > limite
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+        Return condicao()
+    End Function
+
+    ''' <summary>Hands the board a line from the line side, as standard input would.</summary>
+    Public Sub Linha(ByVal vlib As AxvoicerlibLib.Axvoicerlib, ByVal texto As String)
+        vlib.GetOcx().Line(texto)
+    End Sub
+End Module
