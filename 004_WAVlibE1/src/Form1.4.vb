@@ -344,7 +344,7 @@ Partial Public Class Form1
     ''' A zero from SoNumeros marks the key as rejected; setting Handled keeps the character out of
     ''' the text box.
     ''' </summary>
-    Private Sub txtNumerosRecebidos_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtNumerosRecebidos_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumerosRecebidos.KeyPress
         Dim A As Short
         A = Asc(e.KeyChar)
         A = SoNumeros(A)

@@ -5,7 +5,7 @@ Partial Public Class Form1
 
 #Region "Eventos Funções e Propriedades da dll"
 
-    Private Sub txtGrupoB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtGrupoB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGrupoB.KeyPress
         ' A zero result from SoNumeros marks the key handled, which keeps it out of the box.
         Dim KeyAscii As Short = Asc(e.KeyChar)
         KeyAscii = SoNumeros(KeyAscii)
@@ -14,7 +14,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub txtIdentificacao_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtIdentificacao_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtIdentificacao.KeyPress
         Dim KeyAscii As Short = Asc(e.KeyChar)
         KeyAscii = SoNumeros(KeyAscii)
         If (KeyAscii = 0) Then
@@ -22,7 +22,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub txtGrupoII_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtGrupoII_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGroup2.KeyPress
         Dim KeyAscii As Short = Asc(e.KeyChar)
         KeyAscii = SoNumeros(KeyAscii)
         If (KeyAscii = 0) Then
@@ -333,7 +333,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub cbSpan_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSpan.TextChanged
+    Private Sub cbSpan_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSpan.TextChanged, cbSpan.SelectedIndexChanged
         ' Spans are 1-based here, so no selection (index −1) gives 0.
         nSpanCorrente = (cbSpan.SelectedIndex + 1)
         AtualizaAlarme()
@@ -341,7 +341,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub cbPlaca_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPlaca.TextChanged
+    Private Sub cbPlaca_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPlaca.TextChanged, cbPlaca.SelectedIndexChanged
         ' The board must be stored before the alarm and span refresh, since both read
         ' nPlacaCorrente. sInfo is read with the same 1-based board number.
         nPlacaCorrente = (cbPlaca.SelectedIndex + 1)
@@ -666,7 +666,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub cbPlaca2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbPlaca2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPlaca2.TextChanged, cbPlaca2.SelectedIndexChanged
         AtualizaSpansTelaConfig()
 
     End Sub

@@ -322,13 +322,17 @@ namespace voicerlibStub
         public short GetAlarmStatus(short card)
         {
             short ret = CheckCard(card);
-            if (ret == 0)
-                foreach (var alarm in alarms.Where(a => a.Key.StartsWith(card + " ")))
+            if (ret != 0)
+                return ret;
+            // Every alarm that is a state (receive slips are counted events, not states).
+            for (short span = 1; span <= cards[card - 1][1] / 30; span++)
+                for (short code = 2; code <= 256; code *= 2)
                 {
-                    short[] key = alarm.Key.Split(' ').Select(short.Parse).ToArray();
-                    Raise("OnE1Alarm", key[0], key[1], key[2], alarm.Value);
+                    short state;
+                    alarms.TryGetValue(card + " " + span + " " + code, out state);
+                    Raise("OnE1Alarm", card, span, code, state);
                 }
-            return ret;
+            return 0;
         }
 
         // ---- calls

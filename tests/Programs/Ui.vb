@@ -39,9 +39,9 @@ Public Module Ui
         If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
     End Sub
 
-    ''' <summary>Pumps the form's messages until the condition holds (at most 5 s).</summary>
-    Public Function Pump(ByVal condicao As Func(Of Boolean)) As Boolean
-        Dim limite = DateTime.Now.AddSeconds(5)
+    ''' <summary>Pumps the form's messages until the condition holds (5 s unless told).</summary>
+    Public Function Pump(ByVal condicao As Func(Of Boolean), Optional ByVal segundos As Integer = 5) As Boolean
+        Dim limite = DateTime.Now.AddSeconds(segundos)
         Do Until condicao() OrElse DateTime.Now > limite
             Application.DoEvents()
             Thread.Sleep(10)
