@@ -67,8 +67,7 @@ Module Module1
         ' The library writes the text for the return code into this 300-byte unmanaged buffer,
         ' which is read back as ANSI and then released.
         Ptr = Runtime.InteropServices.Marshal.AllocHGlobal(300)
-        ' The buffer address goes in as its integer value written as a string.
-        Form1.vlib.ReturnCodeToString(CShort(nRet), CStr(CInt(Ptr)))
+        Form1.vlib.ReturnCodeToString(CShort(nRet), Ptr)
         sBuffer = Runtime.InteropServices.Marshal.PtrToStringAnsi(Ptr)
         Runtime.InteropServices.Marshal.FreeHGlobal(Ptr)
 

@@ -165,6 +165,12 @@ namespace voicerlibStub
             Task.Delay(milliseconds).ContinueWith(_ => context.Post(__ => action(), null));
         }
 
+        /// <summary>Paths arrive Windows-style; here the folders are split by this system's separator.</summary>
+        private static string Local(string path)
+        {
+            return path.Replace('\\', Path.DirectorySeparatorChar);
+        }
+
         private Port At(short port)
         {
             return port > 0 && port < ports.Count ? ports[port] : new Port();
@@ -390,6 +396,7 @@ namespace voicerlibStub
             short ret = Check(port);
             if (ret != 0)
                 return ret;
+            fileName = Local(fileName);
             if (!File.Exists(fileName))
                 return FileNotFound;
             return Play(port, terminators, (int)Math.Min(new FileInfo(fileName).Length / 8, 30000));
@@ -448,6 +455,7 @@ namespace voicerlibStub
             Port p = ports[port];
             if (p.Recording)
                 EndRecord(port, (short)pvStatusOperacao.staInterrompido);
+            fileName = Local(fileName);
             try
             {
                 WriteWave(fileName, 0);

@@ -49,6 +49,12 @@ Public Module Ui
         Return condicao()
     End Function
 
+    ''' <summary>Waits for the text to show in the box, and fails with the box's text when it does not.</summary>
+    Public Sub Espera(ByVal caixa As Control, ByVal texto As String)
+        Pump(Function() caixa.Text.Contains(texto))
+        Assert.True(caixa.Text.Contains(texto), texto & " not in:" & vbLf & caixa.Text)
+    End Sub
+
     ''' <summary>Hands the board a line from the line side, as standard input would.</summary>
     Public Sub Linha(ByVal vlib As AxvoicerlibLib.Axvoicerlib, ByVal texto As String)
         vlib.GetOcx().Line(texto)

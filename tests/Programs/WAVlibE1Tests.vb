@@ -32,8 +32,7 @@ Public Class WAVlibE1Tests
     End Sub
 
     Private Sub Log(ByVal texto As String)
-        Pump(Function() F.memStatus.Text.Contains(texto))
-        Assert.True(F.memStatus.Text.Contains(texto), texto & " not in:" & vbLf & F.memStatus.Text)
+        Espera(F.memStatus, texto)
     End Sub
 
     <Fact>
