@@ -164,23 +164,22 @@ Public Class Form1
 
 #Region "Configuraçoes de Porta GSM"
 
-            ' These options go to the port typed in txtPorta on every pass, not to nCurrentPort.
-            ' They are written only when a box is checked; an unchecked box leaves the setting as
-            ' it was, whereas btnConfigurar_Click writes 0. Convert.ToInt16 throws FormatException
-            ' for non-numeric or empty text, and OverflowException outside -32768 to 32767.
+            ' These options go to each port of the loop. They are written only when a box is
+            ' checked; an unchecked box leaves the setting as it was, whereas btnConfigurar_Click
+            ' writes 0.
             If (ckbConfirmation.Checked) Then
-                nRet = vlib.ConfigGSMThread(Convert.ToInt16(txtPorta.Text), 6, 1)
-                If nRet <> 0 Then MostraRetorno(Convert.ToInt16(txtPorta.Text), nRet, "ConfigGSMThread - Message Confirmation")
+                nRet = vlib.ConfigGSMThread(nCurrentPort, 6, 1)
+                If nRet <> 0 Then MostraRetorno(nCurrentPort, nRet, "ConfigGSMThread - Message Confirmation")
             End If
 
             If (ckbFlashSMS.Checked) Then
                 'Para tratar SMS Flash USSD na notificacao de mensagem na tela
-                nRet = vlib.ConfigGSMThread(Convert.ToInt16(txtPorta.Text), 2, 1)
+                nRet = vlib.ConfigGSMThread(nCurrentPort, 2, 1)
                 ' Codes 2 and 7 are both switched on together, and a failure of either is logged
                 ' under the same "USSD Enable" label.
-                If nRet <> 0 Then MostraRetorno(Convert.ToInt16(txtPorta.Text), nRet, "ConfigGSMThread - USSD Enable")
-                nRet = vlib.ConfigGSMThread(Convert.ToInt16(txtPorta.Text), 7, 1)
-                If nRet <> 0 Then MostraRetorno(Convert.ToInt16(txtPorta.Text), nRet, "ConfigGSMThread - USSD Enable")
+                If nRet <> 0 Then MostraRetorno(nCurrentPort, nRet, "ConfigGSMThread - USSD Enable")
+                nRet = vlib.ConfigGSMThread(nCurrentPort, 7, 1)
+                If nRet <> 0 Then MostraRetorno(nCurrentPort, nRet, "ConfigGSMThread - USSD Enable")
             End If
 
             ' #### Ao criar a Thread GSM automaticamente é criada a thread da Call Progress portanto agora você pode destruir a call progress e recriar 
@@ -870,6 +869,8 @@ Public Class Form1
     Private Sub btnListaSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnListaSMS.Click
         Dim nRet As Short, pStrListSMS As IntPtr, sListSMS As String = " "
         pStrListSMS = System.Runtime.InteropServices.Marshal.AllocHGlobal(300)
+        ' GSMListSMS does not fill this buffer (the list comes with OnGSMReturnOK), so it starts empty.
+        System.Runtime.InteropServices.Marshal.WriteByte(pStrListSMS, 0)
 
         If (nFlagReady(Convert.ToInt16(txtPorta.Text)) = 0) Then
             ' A flag não encontra-se como ok portanto não alcançou o Evento OnGSMReady o numero certo de vezes

@@ -735,6 +735,8 @@ Public Class Form1
 
         ' The buffer is allocated before the ready check, so the early exit must free it as well.
         pBufferRetorno = AllocHGlobal(300)
+        ' GSMListSMS does not fill this buffer (the list comes with OnGSMReturnOK), so it starts empty.
+        WriteByte(pBufferRetorno, 0)
 
         If nFlagReady(Convert.ToInt16(txtPorta.Text)) = 0 Then
             MostraStatus(Convert.ToInt16(txtPorta.Text), "(btnListaSMS_Click) - Evento OnGSMReady nao OK para a porta especificada")

@@ -36,7 +36,7 @@ namespace voicerlibStub
         private class Port
         {
             public short Card;
-            public bool Playing, Recording, Collecting, InputBuffer, Gsm;
+            public bool Playing, Recording, Collecting, InputBuffer, Gsm, Confirm;
             public int Play, Collect;
             public string PlayTerminators = "", RecordTerminators = "", Terminators = "", RecordPath;
             public short MaxDigits, RecordFormat;
@@ -612,7 +612,13 @@ namespace voicerlibStub
             return ret != 0 ? ret : ports[port].Gsm ? (short)0 : NotRunning;
         }
 
-        public short ConfigGSMThread(short port, short option, short value) { return Check(port); }
+        public short ConfigGSMThread(short port, short option, short value)
+        {
+            short ret = Check(port);
+            if (ret == 0 && option == 6)   // 6: SMS delivery confirmation
+                ports[port].Confirm = value != 0;
+            return ret;
+        }
         public short EnableGSMThread(short port) { return Gsm(port); }
         public short DisableGSMThread(short port) { return Gsm(port); }
         public short GSMCallControl(short port, short action, short index) { return Gsm(port); }
@@ -644,9 +650,15 @@ namespace voicerlibStub
         public short GSMSendSMS(short port, string number, string message)
         {
             short ret = Gsm(port);
-            if (ret == 0)
-                Raise("OnGSMSMSSent", port);
-            return ret;
+            if (ret != 0)
+                return ret;
+            Raise("OnGSMSMSSent", port);
+            if (ports[port].Confirm)
+            {
+                ports[port].Text["GSMGetSMSConfirmation"] = " - Entregue a " + number;
+                Raise("OnGSMSMSConfirmation", port);
+            }
+            return 0;
         }
 
         public short GSMListSMS(short port, short listType)
