@@ -2,7 +2,6 @@ namespace WAVlibDiagE1
 {
     using Microsoft.VisualBasic;
     using Microsoft.VisualBasic.CompilerServices;
-    using Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6;
     using System;
     using System.Windows.Forms;
 

@@ -19,11 +19,10 @@ namespace WAVlibDiagE1
         /// </summary>
         public static void MostraRetornoStartVoicerlib(int nRet, string sTitulo)
         {
-            // The library writes its text into this 300-byte unmanaged buffer, whose address is
-            // passed as a decimal string, so it must be read before it is freed.
+            // The library writes its text into this 300-byte unmanaged buffer, so it must be read
+            // before it is freed.
             IntPtr ptr = Marshal.AllocHGlobal(300);
-            WAVlibDiagE1.My.MyProject.Forms.Form1.vlib.ReturnCodeToString(checked((short) nRet),
-                Conversions.ToString((int) ptr));
+            WAVlibDiagE1.My.MyProject.Forms.Form1.vlib.ReturnCodeToString(checked((short) nRet), ptr);
             string sRetorno = Marshal.PtrToStringAnsi(ptr);
             string sLinha = sTitulo + " - " + sRetorno;
             WAVlibDiagE1.My.MyProject.Forms.Form1.lblRetornoVoicerlib.Text = sLinha + Constants.vbCrLf;
@@ -64,8 +63,7 @@ namespace WAVlibDiagE1
             string sLinha;
             IntPtr ptr = Marshal.AllocHGlobal(100);
             string sRetorno = " ";
-            WAVlibDiagE1.My.MyProject.Forms.Form1.vlib.ReturnCodeToStringCauseBusy(checked((short) nRet),
-                Conversions.ToString((int) ptr));
+            WAVlibDiagE1.My.MyProject.Forms.Form1.vlib.ReturnCodeToStringCauseBusy(checked((short) nRet), ptr);
             sRetorno = Marshal.PtrToStringAnsi(ptr);
             // Port 0 or a negative port leaves out the "(Porta n)" part of the line.
             if (nPorta > (short) 0)
@@ -146,8 +144,7 @@ namespace WAVlibDiagE1
             string sLinha = "";
             IntPtr ptr = Marshal.AllocHGlobal(100);
             string sRetorno = "";
-            WAVlibDiagE1.My.MyProject.Forms.Form1.vlib.ReturnCodeToString(checked((short) nRet),
-                Conversions.ToString((int) ptr));
+            WAVlibDiagE1.My.MyProject.Forms.Form1.vlib.ReturnCodeToString(checked((short) nRet), ptr);
             sRetorno = Marshal.PtrToStringAnsi(ptr);
             if (nPorta > (short) 0)
                 sLinha = "<" + Conversions.ToString(DateAndTime.TimeOfDay) + ">  (Porta " + Conversions.ToString(nPorta) +

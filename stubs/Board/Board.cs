@@ -458,7 +458,7 @@ namespace voicerlibStub
             fileName = Local(fileName);
             try
             {
-                WriteWave(fileName, 0);
+                WriteWave(fileName, 0, p.RecordFormat);
             }
             catch (Exception ex) when (ex is IOException || ex is UnauthorizedAccessException)
             {
@@ -477,7 +477,7 @@ namespace voicerlibStub
         {
             Port p = ports[port];
             p.Recording = false;
-            WriteWave(p.RecordPath, (DateTime.Now - p.RecordStart).TotalSeconds);
+            WriteWave(p.RecordPath, (DateTime.Now - p.RecordStart).TotalSeconds, p.RecordFormat);
             Raise("OnRecordStop", port, status);
         }
 
@@ -492,25 +492,38 @@ namespace voicerlibStub
             return 0;
         }
 
-        /// <summary>A silent 8 kHz, 8-bit mono WAV file of the given length.</summary>
-        private static void WriteWave(string path, double seconds)
+        /// <summary>
+        /// A silent 8 kHz mono WAV file of the given length in the record format: 0 u-law, 2 PCM
+        /// (16 bits), 3 and 5 GSM 6.10, 4 A-law.
+        /// </summary>
+        private static void WriteWave(string path, double seconds, short format)
         {
-            int data = (int)(8000 * Math.Min(seconds, 600));
+            short tag = format == 2 ? (short)1 : format == 4 ? (short)6 : format == 3 || format == 5 ? (short)49 : (short)7;
+            short align = tag == 1 ? (short)2 : tag == 49 ? (short)65 : (short)1;
+            int rate = tag == 1 ? 16000 : tag == 49 ? 1625 : 8000;
+            byte silence = tag == 7 ? (byte)0xFF : tag == 6 ? (byte)0xD5 : (byte)0;
+            int data = align * (int)(rate / align * Math.Min(seconds, 600));
+            int fmt = tag == 49 ? 20 : 16;
             using (var writer = new BinaryWriter(File.Create(path)))
             {
                 writer.Write(Encoding.ASCII.GetBytes("RIFF"));
-                writer.Write(36 + data);
+                writer.Write(20 + fmt + data);
                 writer.Write(Encoding.ASCII.GetBytes("WAVEfmt "));
-                writer.Write(16);
-                writer.Write((short)1);
+                writer.Write(fmt);
+                writer.Write(tag);
                 writer.Write((short)1);
                 writer.Write(8000);
-                writer.Write(8000);
-                writer.Write((short)1);
-                writer.Write((short)8);
+                writer.Write(rate);
+                writer.Write(align);
+                writer.Write(tag == 1 ? (short)16 : tag == 49 ? (short)0 : (short)8);
+                if (tag == 49)
+                {
+                    writer.Write((short)2);
+                    writer.Write((short)320);
+                }
                 writer.Write(Encoding.ASCII.GetBytes("data"));
                 writer.Write(data);
-                writer.Write(Enumerable.Repeat((byte)128, data).ToArray());
+                writer.Write(Enumerable.Repeat(silence, data).ToArray());
             }
         }
 
