@@ -76,11 +76,19 @@ namespace voicerlibStub
         {
             try
             {
-                string line;
-                while ((line = Console.In.ReadLine()) != null)
+                string read;
+                while ((read = Console.In.ReadLine()) != null)
                 {
                     Board board = current;
-                    board.context.Post(_ => board.Line(line), null);
+                    string line = read;
+                    board.context.Post(_ =>
+                    {
+                        try { board.Line(line); }
+                        catch (Exception ex) when (ex is FormatException || ex is OverflowException)
+                        {
+                            Console.Error.WriteLine("Linha ignorada: " + line);
+                        }
+                    }, null);
                 }
             }
             catch (IOException) { }
@@ -96,7 +104,7 @@ namespace voicerlibStub
         {
             string[] words = line.Trim().Split(new[] { ' ' }, 3, StringSplitOptions.RemoveEmptyEntries);
             if (words.Length < 2)
-                return;
+                throw new FormatException();
             short port = short.Parse(words[1]);
             string text = words.Length > 2 ? words[2] : "";
             if (words[0] == "Digits")
@@ -109,14 +117,21 @@ namespace voicerlibStub
                 At(port).Sms[index] = text;
             }
             else if (words[0].StartsWith("On"))
-                Event(words[0], line.Trim().Split(new[] { ' ' }, typeof(_DvoicerlibEvents).GetMethod(words[0]).GetParameters().Length + 1).Skip(1).ToArray());
+                Event(words[0], line.Trim().Substring(words[0].Length));
             else
                 At(port).Text[words[0]] = text;
         }
 
-        private void Event(string name, string[] words)
+        /// <summary>An event from the line; its last text argument takes the rest of the line.</summary>
+        private void Event(string name, string arguments)
         {
-            var parameters = typeof(_DvoicerlibEvents).GetMethod(name).GetParameters();
+            var method = typeof(_DvoicerlibEvents).GetMethod(name);
+            if (method == null)
+                throw new FormatException();
+            var parameters = method.GetParameters();
+            string[] words = arguments.Trim().Split(new[] { ' ' }, parameters.Length, StringSplitOptions.RemoveEmptyEntries);
+            if (words.Length < parameters.Length)
+                throw new FormatException();
             object[] args = parameters.Select((p, i) => Convert.ChangeType(words[i], p.ParameterType)).ToArray();
             short a = (short)args[0];
             if (name == "OnCallerID")
