@@ -111,6 +111,12 @@ Public Class WAVlibE1Tests
                    Assert.Equal(Color.GreenYellow, F.spAlarme.FillColor)
                    F.btnLimpaAlarmes.PerformClick()
                    Assert.Equal("0", F.lblALARM_RAIS_cnt.Text)
+                   Dim mouse = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                   Dim sobre As New MouseEventArgs(MouseButtons.None, 0, F.spLoss.Location.X + 5, F.spLoss.Location.Y + 5, 0)
+                   GetType(Control).GetMethod("OnMouseMove", mouse).Invoke(F.ShapeContainer2, {sobre})
+                   Assert.True(F.lblAlarmeLoss.Visible And Not F.lblSinal.Visible)
+                   GetType(Control).GetMethod("OnMouseLeave", mouse).Invoke(F.ShapeContainer2, {EventArgs.Empty})
+                   Assert.True(F.lblSinal.Visible And Not F.lblAlarmeLoss.Visible)
                    F.cbPlaca.SelectedIndex = 1
                    Assert.Equal(1, F.cbSpan.Items.Count)
                End Sub)
