@@ -36,7 +36,7 @@ namespace voicerlibStub
         private class Port
         {
             public short Card;
-            public bool Playing, Recording, Collecting, InputBuffer, Gsm, Confirm;
+            public bool Playing, Recording, Collecting, InputBuffer, Gsm, Confirm, FskOff;
             public int Play, Collect;
             public string PlayTerminators = "", RecordTerminators = "", Terminators = "", RecordPath;
             public short MaxDigits, RecordFormat;
@@ -134,6 +134,8 @@ namespace voicerlibStub
                 throw new FormatException();
             object[] args = parameters.Select((p, i) => Convert.ChangeType(words[i], p.ParameterType)).ToArray();
             short a = (short)args[0];
+            if (name == "OnCallerID" && At(a).FskOff)
+                return;   // an analog port only detects the caller ID while FSK detection is on
             if (name == "OnCallerID")
                 At(a).Text["GetCallerID"] = (string)args[1];
             if (name == "OnE1Alarm")
@@ -585,7 +587,13 @@ namespace voicerlibStub
         public short DisableAnswerDetection(short port) { return Check(port); }
         public short EnablePulseDetection(short port, short sensitivity) { return Check(port); }
         public short DisablePulseDetection(short port) { return Check(port); }
-        public short EnableFSKDetection(short port, short enable, short callerIdMode) { return Check(port); }
+        public short EnableFSKDetection(short port, short enable, short callerIdMode)
+        {
+            short ret = Check(port);
+            if (ret == 0)
+                ports[port].FskOff = enable == (short)pvEnableFSK.FSK_Disabled;
+            return ret;
+        }
         public short SetDetectionType(short port, short detectionType, short enable) { return Check(port); }
         public short SetSilenceThreshold(short port, short threshold) { return Check(port); }
         public short SetTwist(short port, short twist1, short twist2) { return Check(port); }

@@ -99,6 +99,13 @@ Public Class WAVlibDiag0408Tests
                    Log("(OnCallerID) -> CallerID: 1133334444 - Nome:Maria- Numero:1133334444")
                    Log("(OnAnswerDetected) -> Detectou Atendimento por TIMEOUT")
                    Log("(OnBusyDetected) -> Sinal de Ocupado")
+                   F.chkHabilitaFSK.Checked = True
+                   F.chkHabilitaFSK.Checked = False
+                   Linha(F.vlib, "OnCallerID 2 1155550000")
+                   F.chkHabilitaFSK.Checked = True
+                   Linha(F.vlib, "OnCallerID 2 1166660000")
+                   Log("CallerID: 1166660000")
+                   Assert.DoesNotContain("1155550000", F.memStatus.Text)
                End Sub)
     End Sub
 
