@@ -208,7 +208,7 @@ Partial Public Class Form1
             ' Threads are created only on ports whose interface reports 1. Every port is created
             ' in this loop before any is configured in the next one.
             For nSpan = 1 To nQtdePortas
-                If vlib.GetPortInterface(1) = 1 Then
+                If vlib.GetPortInterface(nSpan) = 1 Then
                     nTemp = vlib.CreateE1Thread(nSpan)
                     If nTemp <> 0 Then
                         MostraStatus(nSpan, nTemp, "Erro ao criar thread R2D MFC")
@@ -217,7 +217,7 @@ Partial Public Class Form1
             Next
 
             For nSpan = 1 To nQtdePortas
-                If vlib.GetPortInterface(1) = 1 Then
+                If vlib.GetPortInterface(nSpan) = 1 Then
                     vlib.ConfigE1Thread(nSpan, MAXCARD, 1)
                     ' Same number the identification box is filled with further down.
                     vlib.SetPortID(nSpan, "1155550100")
