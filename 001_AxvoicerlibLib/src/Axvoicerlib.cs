@@ -76,12 +76,14 @@ namespace AxvoicerlibLib
         public event _DvoicerlibEvents_OnE1FramerResponseEventHandler OnE1FramerResponse;
         public event _DvoicerlibEvents_OnAudioSignalDetectedEventHandler OnAudioSignalDetected;
         public event _DvoicerlibEvents_OnSilenceDetectedEventHandler OnSilenceDetected;
+
         public Axvoicerlib()
         {
             if (SynchronizationContext.Current == null)
                 SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
             ocx = (voicerlibLib._Dvoicerlib)Microsoft.VisualBasic.Interaction.CreateObject(ProgId);
             sink = new voicerlibLib._DvoicerlibEvents_SinkHelper();
+            // Each board event is raised here with this control as sender and its argument object.
             sink.m_OnFlashDetectedDelegate = (port) => OnFlashDetected?.Invoke(this, new _DvoicerlibEvents_OnFlashDetectedEvent(port));
             sink.m_OnGSMTimeoutDelegate = (port, state) => OnGSMTimeout?.Invoke(this, new _DvoicerlibEvents_OnGSMTimeoutEvent(port, state));
             sink.m_OnGSMMessageDelegate = (port, state) => OnGSMMessage?.Invoke(this, new _DvoicerlibEvents_OnGSMMessageEvent(port, state));
@@ -138,7 +140,9 @@ namespace AxvoicerlibLib
             sink.m_OnErrorDetectedDelegate = (card, errorCode) => OnErrorDetected?.Invoke(this, new _DvoicerlibEvents_OnErrorDetectedEvent(card, errorCode));
             sink.m_OnE1FramerResponseDelegate = (card, e1Id, response) => OnE1FramerResponse?.Invoke(this, new _DvoicerlibEvents_OnE1FramerResponseEvent(card, e1Id, response));
             sink.m_OnAudioSignalDetectedDelegate = (port, signalCode) => OnAudioSignalDetected?.Invoke(this, new _DvoicerlibEvents_OnAudioSignalDetectedEvent(port, signalCode));
-            sink.m_OnSilenceDetectedDelegate = (port, status) => OnSilenceDetected?.Invoke(this, new _DvoicerlibEvents_OnSilenceDetectedEvent(port, status));            IConnectionPoint point;
+            sink.m_OnSilenceDetectedDelegate = (port, status) => OnSilenceDetected?.Invoke(this, new _DvoicerlibEvents_OnSilenceDetectedEvent(port, status));
+
+            IConnectionPoint point;
             Guid events = typeof(voicerlibLib._DvoicerlibEvents).GUID;
             ((IConnectionPointContainer)ocx).FindConnectionPoint(ref events, out point);
             point.Advise(sink, out sink.m_dwCookie);
