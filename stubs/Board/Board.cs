@@ -134,10 +134,12 @@ namespace voicerlibStub
                 throw new FormatException();
             object[] args = parameters.Select((p, i) => Convert.ChangeType(words[i], p.ParameterType)).ToArray();
             short a = (short)args[0];
-            if (name == "OnCallerID" && At(a).FskOff)
-                return;   // an analog port only detects the caller ID while FSK detection is on
             if (name == "OnCallerID")
+            {
+                if (At(a).FskOff)
+                    return;   // an analog port only detects the caller ID while FSK detection is on
                 At(a).Text["GetCallerID"] = (string)args[1];
+            }
             if (name == "OnE1Alarm")
                 alarms[args[0] + " " + args[1] + " " + args[2]] = (short)args[3];
             Raise(name, args);
@@ -203,11 +205,11 @@ namespace voicerlibStub
             return !DriverEnabled ? NotStarted : card < 1 || card > cards.Count ? InvalidCard : (short)0;
         }
 
-        private short Answer(short port, string name)
+        /// <summary>The board's answer to a command: the event, when the command's check passed.</summary>
+        private short Answer(short ret, string name, params object[] args)
         {
-            short ret = Check(port);
             if (ret == 0)
-                Raise(name, port);
+                Raise(name, args);
             return ret;
         }
 
@@ -361,15 +363,13 @@ namespace voicerlibStub
         // ---- calls
         public short Dial(short port, string number, short delay, short supervision)
         {
-            short ret = Answer(port, "OnCalling");
-            if (ret == 0)
-                Raise("OnAfterDial", port);
-            return ret;
+            short ret = Answer(Check(port), "OnCalling", port);
+            return Answer(ret, "OnAfterDial", port);
         }
 
-        public short PickUp(short port, short signalling) { return Answer(port, "OnAfterPickup"); }
-        public short HangUp(short port) { return Answer(port, "OnAfterHangUp"); }
-        public short Flash(short port, short durationMs, short param3) { return Answer(port, "OnAfterFlash"); }
+        public short PickUp(short port, short signalling) { return Answer(Check(port), "OnAfterPickup", port); }
+        public short HangUp(short port) { return Answer(Check(port), "OnAfterHangUp", port); }
+        public short Flash(short port, short durationMs, short param3) { return Answer(Check(port), "OnAfterFlash", port); }
         public short GetCallerID(short port, IntPtr buffer) { return WriteText(port, buffer, "GetCallerID"); }
         public short GetNameID(short port, IntPtr buffer) { return WriteText(port, buffer, "GetNameID"); }
         public short GetE1Number(short port, IntPtr buffer) { return WriteText(port, buffer, "GetE1Number"); }
@@ -655,25 +655,13 @@ namespace voicerlibStub
                 ports[port].Confirm = value != 0;
             return ret;
         }
+
         public short EnableGSMThread(short port) { return Gsm(port); }
         public short DisableGSMThread(short port) { return Gsm(port); }
         public short GSMCallControl(short port, short action, short index) { return Gsm(port); }
 
-        public short GSMRestartPort(short port)
-        {
-            short ret = Gsm(port);
-            if (ret == 0)
-                Raise("OnGSMReady", port, (short)1);
-            return ret;
-        }
-
-        public short GSMCheckSignalQuality(short port)
-        {
-            short ret = Gsm(port);
-            if (ret == 0)
-                Raise("OnGSMSignalQuality", port);
-            return ret;
-        }
+        public short GSMRestartPort(short port) { return Answer(Gsm(port), "OnGSMReady", port, (short)1); }
+        public short GSMCheckSignalQuality(short port) { return Answer(Gsm(port), "OnGSMSignalQuality", port); }
 
         public short GSMGetSignalQuality(short port, IntPtr buffer)
         {
@@ -697,13 +685,7 @@ namespace voicerlibStub
             return 0;
         }
 
-        public short GSMListSMS(short port, short listType)
-        {
-            short ret = Gsm(port);
-            if (ret == 0)
-                Raise("OnGSMReturnOK", port, (short)43);
-            return ret;
-        }
+        public short GSMListSMS(short port, short listType) { return Answer(Gsm(port), "OnGSMReturnOK", port, (short)43); }
 
         public short GSMGetIndexList(short port, IntPtr buffer)
         {
