@@ -128,7 +128,12 @@ Public Class Form1
     End Sub
 
     Private Sub btnLeiaMe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeiaMe.Click
-        System.Diagnostics.Process.Start(System.AppDomain.CurrentDomain.BaseDirectory() & "LeiaMe.txt")
+        ' Mono on Linux starts no viewer for a text file; there the desktop's opener shows it.
+        Try
+            System.Diagnostics.Process.Start(System.AppDomain.CurrentDomain.BaseDirectory() & "LeiaMe.txt")
+        Catch ex As System.ComponentModel.Win32Exception
+            System.Diagnostics.Process.Start("xdg-open", """" & System.AppDomain.CurrentDomain.BaseDirectory() & "LeiaMe.txt""")
+        End Try
     End Sub
 
     Private Sub btnFinalizaVoicerLib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinalizaVoicerLib.Click

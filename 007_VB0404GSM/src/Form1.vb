@@ -142,7 +142,12 @@ Public Class Form1
 
     Private Sub btnLeiaMe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeiaMe.Click
         'Mostra o arquivo de Leia Me no notepad, possui informa  coes de atualizacao da lib e do programa
-        System.Diagnostics.Process.Start(System.AppDomain.CurrentDomain.BaseDirectory & "LeiaMe.txt")
+        ' Mono on Linux starts no viewer for a text file; there the desktop's opener shows it.
+        Try
+            System.Diagnostics.Process.Start(System.AppDomain.CurrentDomain.BaseDirectory & "LeiaMe.txt")
+        Catch ex As System.ComponentModel.Win32Exception
+            System.Diagnostics.Process.Start("xdg-open", """" & System.AppDomain.CurrentDomain.BaseDirectory & "LeiaMe.txt""")
+        End Try
     End Sub
 
     Private Sub btnCriaThread_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCriaThread.Click

@@ -79,7 +79,12 @@ Public Class Form1
     Private Sub btnLeiaMe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeiaMe.Click
         ' Opens the file with its associated program. Process.Start throws if LeiaMe.txt is
         ' missing.
-        Process.Start(AppDomain.CurrentDomain.BaseDirectory() & "LeiaMe.txt")
+        ' Mono on Linux starts no viewer for a text file; there the desktop's opener shows it.
+        Try
+            Process.Start(AppDomain.CurrentDomain.BaseDirectory() & "LeiaMe.txt")
+        Catch ex As System.ComponentModel.Win32Exception
+            Process.Start("xdg-open", """" & AppDomain.CurrentDomain.BaseDirectory() & "LeiaMe.txt""")
+        End Try
     End Sub
 
     Private Sub btnCriaThread_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCriaThread.Click
