@@ -519,9 +519,9 @@ Partial Public Class Form1
         ' Only alarmData values 1 (both ends set as CPE) and 0 (both set as NET) are logged; any
         ' other value is ignored.
         If (e.alarmData = 1) Then
-            MostraStatus(e.alarmData, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como CPE - Placa: " & e.alarmData & " Span " & e.span)
+            MostraStatus(e.alarmData, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como CPE - Placa: " & e.card & " Span " & e.span)
         ElseIf (e.alarmData = 0) Then
-            MostraStatus(e.alarmData, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como NET - Placa: " & e.alarmData & " Span " & e.span)
+            MostraStatus(e.alarmData, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como NET - Placa: " & e.card & " Span " & e.span)
         End If
     End Sub
 

@@ -19,7 +19,7 @@ namespace voicerlibStub
     public class Board : _Dvoicerlib, IConnectionPointContainer, IConnectionPoint
     {
         public const short NotStarted = 1101, InvalidPort = 1106, InvalidCard = 1107, AlreadyStarted = 1108,
-            FileNotFound = 1110, NotRunning = 1111, NoSms = 1112;
+            FileNotFound = 1110, NotRunning = 1111, NoSms = 1112, NoCards = 1025;
 
         private static readonly Dictionary<string, short[]> Models = new Dictionary<string, short[]>
         {   // model: type code, ports, interface (1 = E1, 2 = GSM)
@@ -253,6 +253,8 @@ namespace voicerlibStub
         {
             if (DriverEnabled)
                 return AlreadyStarted;
+            if (cards.Count == 0)
+                return NoCards;
             DriverEnabled = true;
             for (short card = 1; card <= cards.Count; card++)
                 if (cards[card - 1][2] == 1)
@@ -288,6 +290,7 @@ namespace voicerlibStub
                 case FileNotFound: return Write(buffer, "Arquivo nao encontrado");
                 case NotRunning: return Write(buffer, "Operacao nao esta em andamento");
                 case NoSms: return Write(buffer, "Nenhum SMS neste indice");
+                case NoCards: return Write(buffer, "Nenhuma placa instalada");
                 case (short)pvErrorCodes.InputBufferAlreadyEnabled: return Write(buffer, "InputBuffer ja habilitado");
                 default: return Write(buffer, "Erro " + code);
             }
@@ -715,11 +718,11 @@ namespace voicerlibStub
         }
 
         public short GSMClearAllSMS(short port, short mode)
-        {
+        {   // mode 0 asks for the memory count, answered by OnGSMMemory; the other modes delete
             short ret = Gsm(port);
-            if (ret == 0)
+            if (ret == 0 && mode != 0)
                 ports[port].Sms.Clear();
-            return ret;
+            return mode == 0 ? Answer(ret, "OnGSMMemory", port) : ret;
         }
 
         public short GSMGetMemory(short port, IntPtr buffer)

@@ -150,6 +150,8 @@ Public Class VB0404GSMTests
                    Linha(F.vlib, "SMS 2 primeira mensagem")
                    Linha(F.vlib, "SMS 2 segunda")
                    Linha(F.vlib, "SMS 2 terceira")
+                   F.btnListaQtdeSMS.PerformClick()
+                   Log("(Porta 2) - (OnGSMMemory) - SM 3/30")
                    F.btnListaSMS.PerformClick()
                    Log("(OnGSMReturnOK) - GSMGetIndexListSMS1,2,3")
                    F.txtIndiceMgs.Text = "1"
