@@ -569,12 +569,12 @@ Partial Public Class Form1
         ' The input buffer is left enabled while monitoring, since monitoring runs with it
         ' enabled.
         If ckMonitorarAudio.Checked = False Then
-            nRet = vlib.DisableInputBuffer(Convert.ToInt16(txtCanal.Text))
+            nRet = vlib.DisableInputBuffer(nPortaEmUso)
 
             If nRet <> 0 Then
-                MostraStatus(Convert.ToInt16(txtCanal.Text), "Erro ao desabilitar o input buffer." & "nRet " & nRet.ToString)
+                MostraStatus(nPortaEmUso, "Erro ao desabilitar o input buffer." & "nRet " & nRet.ToString)
             Else
-                MostraStatus(Convert.ToInt16(txtCanal.Text), "Desabilitou o input buffer")
+                MostraStatus(nPortaEmUso, "Desabilitou o input buffer")
             End If
 
         End If
@@ -644,7 +644,7 @@ Partial Public Class Form1
 
     Private Sub btnPararReproducao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPararReproducao.Click
         Dim nRet As Short
-        If vlib.IsPlaying(Convert.ToInt16(txtCanal.Text)) = True Then
+        If vlib.IsPlaying(nPortaEmUso) = True Then
             nRet = vlib.StopPlayFile(nPortaEmUso)
             If nRet <> 0 Then
                 MostraStatus(nPortaEmUso, "Erro ao interromper a reprodução." & "nRet " & nRet.ToString)
@@ -660,11 +660,11 @@ Partial Public Class Form1
 
         ' Recording runs in this order: input buffer off, format, gain, buffer back on, then
         ' RecordFile. vlib_OnRecordStop turns the buffer off again unless monitoring is on.
-        nRet = vlib.DisableInputBuffer(Convert.ToInt16(txtCanal.Text))
+        nRet = vlib.DisableInputBuffer(nPortaEmUso)
         If nRet <> 0 Then
-            MostraStatus(Convert.ToInt16(txtCanal.Text), "Erro ao desabilitar o input buffer." & "nRet " & nRet.ToString)
+            MostraStatus(nPortaEmUso, "Erro ao desabilitar o input buffer." & "nRet " & nRet.ToString)
         Else
-            MostraStatus(Convert.ToInt16(txtCanal.Text), "Desabilitou o input buffer")
+            MostraStatus(nPortaEmUso, "Desabilitou o input buffer")
         End If
 
         Select Case cbFormatoAudio.SelectedIndex
@@ -895,6 +895,9 @@ Partial Public Class Form1
     Private Sub OnDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbONDetPulso.CheckedChanged
 
         Dim nRet, nPorta As Short
+
+        ' Unchecking ON (OFF chosen, or the reset at shutdown) enables nothing.
+        If Not rbONDetPulso.Checked Then Exit Sub
 
         ' Sensitivity comes from txtSensPulso, limited to -42..12 in the designer.
         For nPorta = nCanalInicial To nCanalFinal

@@ -158,8 +158,10 @@ Public Class WAVlibDiag0408Tests
                    Log("(OnPlayStop) -> Mensagem Interrompida - Digito  #")
                    F.btnFalar.PerformClick()
                    Assert.True(Pump(Function() F.vlib.IsPlaying(1)))
+                   ' Typed into the box, not yet taken by it: the port in use is still 1.
+                   F.txtCanal.Controls.OfType(Of TextBox)().Single().Text = "2"
                    F.btnPararReproducao.PerformClick()
-                   Log("(OnPlayStop) -> Mensagem Interrompida Manualmente")
+                   Log("(Porta 1) - (OnPlayStop) -> Mensagem Interrompida Manualmente")
                End Sub)
     End Sub
     <Fact>
