@@ -66,6 +66,12 @@ Partial Public Class Form1
         ' must be at least 3 characters long, or Substring throws.
         strv2 = strv1.Substring(3, Lenn - 3)
 
+        ' Sync lines 3 and 4 are shown only for the four-span model.
+        rbSincLinha3.Visible = False
+        rbSincLinha4.Visible = False
+        rbSincLinha3.Enabled = False
+        rbSincLinha4.Enabled = False
+
         ' Exact, case-sensitive match. Any other model keeps only span 1.
         If (strv2 = "VB6060PCI") OrElse (strv2 = "VB6060PCIe") Then
             cbSpan.Items.Add("2")

@@ -144,6 +144,7 @@ Partial Public Class Form1
             lblRetornoVoicerlib.ForeColor = Color.Red
             lblDescricaoErro.ForeColor = Color.Red
             Call MostraRetornoStartVoicerlib(nResp, "Erro ao inicializar a VoicerLib")
+            Marshal.FreeHGlobal(sInfoTemp)
             Return 0
         End If
 
@@ -187,6 +188,7 @@ Partial Public Class Form1
             Else
                 ' Any card that is not E1 ends the whole application right here.
                 MessageBox.Show("A placa não é E1 Digital")
+                Marshal.FreeHGlobal(sInfoTemp)
                 End
             End If
         Next
@@ -261,9 +263,9 @@ Partial Public Class Form1
 
             ''----------------Thread ISDN
             For nPlaca = 1 To nQtdePlacas
-                ' The span count is the port total divided by 30. For example, 60 ports gives
-                ' spans 1 and 2.
-                For nSpan = 1 To (vlib.GetPortsCount() / 30)
+                ' The span count is the card's port count divided by 30. For example, 60 ports
+                ' gives spans 1 and 2.
+                For nSpan = 1 To (vlib.GetCardPortsCount(nPlaca) / 30)
                     ' The switch type is set first. Options 1-7 follow before CreateISDNThread, so
                     ' the thread starts with them already applied.
                     vlib.ConfigISDNThread(nPlaca, nSpan, 0, VoicerlibLib.TipoISDNThread.ISDN_SWITCH_TYPE_CPE)
@@ -396,7 +398,7 @@ Partial Public Class Form1
             ElseIf (Not bProtocoloR2) Then
 
                 For nPlaca = 1 To nQtdePlacas
-                    For nSpan = 1 To (vlib.GetPortsCount() / 30)
+                    For nSpan = 1 To (vlib.GetCardPortsCount(nPlaca) / 30)
                         nTemp = vlib.DestroyISDNThread(nPlaca, nSpan)
                         If nTemp <> 0 Then
                             MostraStatus(nPlaca, nTemp, "Erro ao destruir thread ISDN PRI da placa " & nPlaca.ToString + " do span " + nSpan.ToString)

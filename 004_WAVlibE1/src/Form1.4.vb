@@ -113,17 +113,17 @@ Partial Public Class Form1
 
             ' Recuperação de LOSS, Alarme RED
             Case 1
-                ' Unlike the other codes, this branch does not look at alarmData. Every event sets
-                ' the state and bumps the counter.
                 MostraStatus(e.card, "Span: " & e.e1Id.ToString & " ALARM_RSLIP state " & e.alarmData.ToString)
                 ' resiste para falha em geral
-                rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state = 1
-                ' rcStructAlarm is indexed directly by the card and span numbers from the event,
-                ' so it must be sized to hold every card and span the library can report.
-                rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state_cnt += 1
-                If nPlacaCorrente = e.card AndAlso nSpanCorrente = e.e1Id Then
-                    lblALARM_RSLIP_cnt.Text = rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state_cnt.ToString()
-                    lblRSLIP.ForeColor = Color.Red
+                If (e.alarmData = 1) Then
+                    rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state = 1
+                    ' rcStructAlarm is indexed directly by the card and span numbers from the event,
+                    ' so it must be sized to hold every card and span the library can report.
+                    rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state_cnt += 1
+                    If nPlacaCorrente = e.card AndAlso nSpanCorrente = e.e1Id Then
+                        lblALARM_RSLIP_cnt.Text = rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state_cnt.ToString()
+                        lblRSLIP.ForeColor = Color.Red
+                    End If
                 Else
                     rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state = 0
                     If nPlacaCorrente = e.card AndAlso nSpanCorrente = e.e1Id Then
@@ -358,6 +358,7 @@ Partial Public Class Form1
         Dim j As Short
         Dim ret As Short
         Dim card As Short
+        Dim nMinDig, nMaxDig As Short
 
 
         ' Card and span are only read for ISDN. Under R2 both stay 0, but the ISDN block that uses
@@ -385,6 +386,7 @@ Partial Public Class Form1
         End If
 
         btnAplicarConfiguracoes.Cursor = Cursors.WaitCursor
+        lblAplicarConf.Text = ""
 
         ' Alarm counters are reset before the new settings go out, so the counts shown afterwards
         ' start from this configuration.
@@ -552,6 +554,15 @@ Partial Public Class Form1
             If vlib.GetCardInterface(card) = 1 Then
 
 
+                ' The digit boxes are read before the thread is stopped, so a box that is not a
+                ' number leaves the thread running.
+                If Not (Short.TryParse(txtMinDig.Text, nMinDig) AndAlso Short.TryParse(txtMaxDig.Text, nMaxDig)) Then
+                    MsgBox("Insira o número mínimo e máximo de dígitos", MsgBoxStyle.Exclamation, "Atenção, preencha corretamente os campos")
+                    txtMinDig.Focus()
+                    btnAplicarConfiguracoes.Cursor = Cursors.Default
+                    Exit Sub
+                End If
+
                 ' The ISDN thread is disabled before the ConfigISDNThread calls and enabled again
                 ' after them, so every option below is applied while the thread is stopped.
                 ret = vlib.DisableISDNThread(card, span) 'Antes de habilitar as placas DisableISDNThread
@@ -571,11 +582,8 @@ Partial Public Class Form1
                     vlib.ConfigISDNThread(card, span, 6, 0)
                 End If
 
-                ' Empty or non-numeric text throws here, after the thread was disabled above and
-                ' before it is enabled again below. Unlike the R2 fields, these boxes are not
-                ' checked first.
-                vlib.ConfigISDNThread(card, span, 2, Convert.ToInt16(txtMinDig.Text))
-                vlib.ConfigISDNThread(card, span, 3, Convert.ToInt16(txtMaxDig.Text))
+                vlib.ConfigISDNThread(card, span, 2, nMinDig)
+                vlib.ConfigISDNThread(card, span, 3, nMaxDig)
 
                 If rbGerarTomSim.Checked = True Then
                     vlib.ConfigISDNThread(card, span, 7, 1)
@@ -606,7 +614,8 @@ Partial Public Class Form1
         End If
 
 
-        lblAplicarConf.Text = "Configuração feita com sucesso"
+        ' An error text set above stays in the label.
+        If lblAplicarConf.Text = "" Then lblAplicarConf.Text = "Configuração feita com sucesso"
         btnAplicarConfiguracoes.Cursor = Cursors.Default
         TmrLabel.Enabled = True
 

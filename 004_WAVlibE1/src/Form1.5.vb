@@ -45,15 +45,16 @@ Partial Public Class Form1
     Private Sub btnGravar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGravar.Click
         Dim ret As Short
         Dim retorno As Short
+        Dim nCanal As Short
         Dim formato As String = ""
         Dim nPorta As Integer
-        If txtCanal.Text <> "" Then
+        If Short.TryParse(txtCanal.Text, nCanal) Then
             If txtCaminhoGravacao.Text <> "" Then
                 If cbFormatoDeAudio.Text <> "" Then
                     ' GetSpanAbsolute maps board, span and channel to one absolute port. A result
                     ' of 0 means there is no such port, and then nothing below runs and nothing is
                     ' logged.
-                    ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), Convert.ToInt32(txtCanal.Text))
+                    ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
                     If ret <> 0 Then
                         ' The combo index maps to a library format code: 0→0, 1→2, 2→3, 3→4, 4→5,
                         ' so code 1 is never sent. The combo items must stay in this order or the
@@ -143,8 +144,9 @@ Partial Public Class Form1
     Private Sub btnPararGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPararGravacao.Click
         Dim ret As Short
         Dim retorno As Short
-        If txtCanal.Text <> "" Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), Convert.ToInt32(txtCanal.Text))
+        Dim nCanal As Short
+        If Short.TryParse(txtCanal.Text, nCanal) Then
+            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
             If ret <> 0 Then
                 ' Stopping and releasing the input buffer happen only while IsRecording is true.
                 ' Otherwise the click does nothing and logs nothing.
@@ -174,8 +176,9 @@ Partial Public Class Form1
     Private Sub btnAtender_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtender.Click
         Dim ret As Short
         Dim retorno As Short = 0
-        If txtCanal.Text <> "" Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), Convert.ToInt32(txtCanal.Text))
+        Dim nCanal As Short
+        If Short.TryParse(txtCanal.Text, nCanal) Then
+            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
             If ret <> 0 Then
                 ' Error 1116 is shown as the port already being held by another resource. Every
                 ' other non-zero code goes to the generic log line.
@@ -209,8 +212,9 @@ Partial Public Class Form1
     Private Sub btnDesligar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDesligar.Click
         Dim ret As Short
         Dim retorno As Short
-        If txtCanal.Text <> "" Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), Convert.ToInt32(txtCanal.Text))
+        Dim nCanal As Short
+        If Short.TryParse(txtCanal.Text, nCanal) Then
+            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
             If ret <> 0 Then
                 ' Both branches make the same HangUp call and differ only in the log text. Under
                 ' ISDN the release is reported as pending, and its end shows up later as state
@@ -248,9 +252,10 @@ Partial Public Class Form1
     Private Sub btnDiscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDiscar.Click
         Dim ret As Short
         Dim retorno As Short
-        If txtCanal.Text <> "" Then
+        Dim nCanal As Short
+        If Short.TryParse(txtCanal.Text, nCanal) Then
             If txtNumero.Text <> "" Then
-                ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), Convert.ToInt32(txtCanal.Text))
+                ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
                 If ret <> 0 Then
                     ' Under ISDN only, text, PortID and NameID are set before Dial so they travel
                     ' with the call. A failure here is logged but does not stop the dial.
@@ -286,18 +291,15 @@ Partial Public Class Form1
                     If (Not bProtocoloR2) Then
                         retorno = vlib.Dial(ret, txtNumero.Text, 100, 1)
                         If retorno <> 0 Then
-                            ' On 1117 the port is picked up and the dial is retried once. Those
-                            ' two lines are logged only if a retry fails, and they show the first
-                            ' Dial's code.
+                            ' On 1117 the port is picked up and the dial is retried once; each
+                            ' step is logged with its own code.
                             If (retorno = 1117) Then
 
-                                If (vlib.PickUp(ret, 100) <> 0) Then
-                                    MostraStatus(ret, retorno, "Atendeu ")
-                                End If
+                                retorno = vlib.PickUp(ret, 100)
+                                MostraStatus(ret, retorno, "Atendeu ")
 
-                                If (vlib.Dial(ret, txtNumero.Text, 100, 1) <> 0) Then
-                                    MostraStatus(ret, retorno, "Discou  ")
-                                End If
+                                retorno = vlib.Dial(ret, txtNumero.Text, 100, 1)
+                                MostraStatus(ret, retorno, "Discou  ")
                             Else
                                 MostraStatus(ret, retorno, "Erro ao discar")
                             End If
@@ -361,11 +363,12 @@ Partial Public Class Form1
     Private Sub btnReproduzir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReproduzir.Click
         Dim ret As Short
         Dim retorno As Short
+        Dim nCanal As Short
         Dim nPorta As Integer
-        If txtCanal.Text <> "" Then
+        If Short.TryParse(txtCanal.Text, nCanal) Then
             If txtCaminhoReproducao.Text <> "" Then
                 If cbFormatoDeAudio.Text <> "" Then
-                    ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), Convert.ToInt32(txtCanal.Text))
+                    ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
                     If ret <> 0 Then
                         ' Same index-to-code map as for recording. Playback is started even if
                         ' setting the format failed.
@@ -430,8 +433,9 @@ Partial Public Class Form1
     Private Sub btnPararReproducao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPararReproducao.Click
         Dim ret As Short
         Dim retorno As Short
-        If txtCanal.Text <> "" Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), Convert.ToInt32(txtCanal.Text))
+        Dim nCanal As Short
+        If Short.TryParse(txtCanal.Text, nCanal) Then
+            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
             If ret <> 0 Then
                 ' Stop is sent only while IsPlaying is true; otherwise the click does nothing.
                 If vlib.IsPlaying(ret) Then
@@ -519,9 +523,9 @@ Partial Public Class Form1
         ' Only alarmData values 1 (both ends set as CPE) and 0 (both set as NET) are logged; any
         ' other value is ignored.
         If (e.alarmData = 1) Then
-            MostraStatus(e.alarmData, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como CPE - Placa: " & e.card & " Span " & e.span)
+            MostraStatus(e.card, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como CPE - Placa: " & e.card & " Span " & e.span)
         ElseIf (e.alarmData = 0) Then
-            MostraStatus(e.alarmData, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como NET - Placa: " & e.card & " Span " & e.span)
+            MostraStatus(e.card, "(OnErrorNodeConfig) - Tipo de ambiente local e remoto configurados como NET - Placa: " & e.card & " Span " & e.span)
         End If
     End Sub
 
@@ -533,10 +537,13 @@ Partial Public Class Form1
 
     Private Sub vlib_OnPlayStop(ByVal sender As Object, ByVal e As _DvoicerlibEvents_OnPlayStopEvent) Handles vlib.OnPlayStop
         Dim teste As Integer
+        Dim nCanal As Short
         ' The absolute port is rebuilt from the channel box as channel + 30 × (span − 1), so span
         ' 2, channel 5 gives 35. Only a stop event for the port on screen is logged, and stop
-        ' events from other ports are dropped.
-        teste = vlib.GetAbsolutePortNumber(CShort(nPlacaCorrente), CShort(Convert.ToInt32(txtCanal.Text) + (30 * (nSpanCorrente - 1))))
+        ' events from other ports, or with no channel in the box, are dropped.
+        If Short.TryParse(txtCanal.Text, nCanal) Then
+            teste = vlib.GetAbsolutePortNumber(CShort(nPlacaCorrente), CShort(nCanal + (30 * (nSpanCorrente - 1))))
+        End If
         If e.port = teste Then
             MostraStatus(e.port, "(OnPlayStop) - Finalizou a reprodução do arquivo")
         End If

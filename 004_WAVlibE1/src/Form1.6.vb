@@ -32,19 +32,20 @@ Partial Public Class Form1
 #Region "WavExamples"
 
     ''' <summary>
-    ''' Runs on every toggle of the check box. The channel and the format must both be filled in. If
-    ''' either is empty, a warning is shown, the board is not touched, and the check box keeps its
-    ''' new state.
+    ''' Runs on every toggle of the check box. The channel (a number) and the format must both be
+    ''' filled in. If either is not, a warning is shown, the board is not touched, and the check box
+    ''' keeps its new state.
     ''' </summary>
     Private Sub chkGravaTxRx_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkGravaTxRx.CheckedChanged
         Dim nCanalAbsoluto As Short
         Dim nRet As Short = 0
         Dim strFormato As String = ""
+        Dim nCanal As Short
 
-        If txtCanal.Text <> "" Then
+        If Short.TryParse(txtCanal.Text, nCanal) Then
             If cbFormatoDeAudio.Text <> "" Then
                 'pega o canal absoluto
-                nCanalAbsoluto = vlib.GetSpanAbsolute(nPlacaCorrente, nSpanCorrente, Convert.ToInt32(txtCanal.Text))
+                nCanalAbsoluto = vlib.GetSpanAbsolute(nPlacaCorrente, nSpanCorrente, nCanal)
                 ' A result of zero is taken as no channel, and the handler then ends without
                 ' logging anything.
                 If nCanalAbsoluto <> 0 Then

@@ -63,7 +63,7 @@ Module Module1
         'Concatena string com mensagem da Voicerlib.DLL
         strString = Marshal.PtrToStringAnsi(ptString)
         If nPorta > 0 Then
-            strStatus = "<" + TimeOfDay + "(Porta " + nPorta.ToString + ") - " + sTitulo + " - " + strString
+            strStatus = "<" + TimeOfDay + "> - (Porta " + nPorta.ToString + ") - " + sTitulo + " - " + strString
 
         Else
             strStatus = "<" + TimeOfDay + "> - " + sTitulo + " - " + strString

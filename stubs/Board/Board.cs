@@ -18,7 +18,7 @@ namespace voicerlibStub
     [ProgId("voicerlib.voicerlibCtrl.1"), ComVisible(true)]
     public class Board : _Dvoicerlib, IConnectionPointContainer, IConnectionPoint
     {
-        public const short NotStarted = 1101, InvalidPort = 1106, InvalidCard = 1107, AlreadyStarted = 1108,
+        public const short NotStarted = 1101, InvalidPort = 1106, InvalidCard = 1107, AlreadyStarted = 1108, InvalidSpan = 1109,
             FileNotFound = 1110, NotRunning = 1111, NoSms = 1112, NoCards = 1025;
 
         private static readonly Dictionary<string, short[]> Models = new Dictionary<string, short[]>
@@ -205,6 +205,13 @@ namespace voicerlibStub
             return !DriverEnabled ? NotStarted : card < 1 || card > cards.Count ? InvalidCard : (short)0;
         }
 
+        /// <summary>An E1 card has one span for each 30 ports.</summary>
+        private short CheckSpan(short card, short span)
+        {
+            short ret = CheckCard(card);
+            return ret == 0 && (span < 1 || span > cards[card - 1][1] / 30) ? InvalidSpan : ret;
+        }
+
         /// <summary>The board's answer to a command: the event, when the command's check passed.</summary>
         private short Answer(short ret, string name, params object[] args)
         {
@@ -286,6 +293,7 @@ namespace voicerlibStub
                 case NotStarted: return Write(buffer, "VoicerLib nao iniciada");
                 case InvalidPort: return Write(buffer, "Canal invalido");
                 case InvalidCard: return Write(buffer, "Placa invalida");
+                case InvalidSpan: return Write(buffer, "Span invalido");
                 case AlreadyStarted: return Write(buffer, "VoicerLib ja iniciada");
                 case FileNotFound: return Write(buffer, "Arquivo nao encontrado");
                 case NotRunning: return Write(buffer, "Operacao nao esta em andamento");
@@ -339,9 +347,10 @@ namespace voicerlibStub
             return ret;
         }
 
-        public short SetCardSyncMode(short card, short mode) { return CheckCard(card); }
+        // Sync from line A, B, C or D (modes 1, 2, 15, 16) takes span 1 to 4; 3 is the internal clock.
+        public short SetCardSyncMode(short card, short mode) { return mode == 3 ? CheckCard(card) : CheckSpan(card, (short)(mode < 15 ? mode : mode - 12)); }
         public short SetAlarmMode(short card, short mode) { return CheckCard(card); }
-        public short SetE1CRC4Option(short card, short span, short enable) { return CheckCard(card); }
+        public short SetE1CRC4Option(short card, short span, short enable) { return CheckSpan(card, span); }
         public short SetCardDetections(short card, short detection, short frequency, short param4) { return CheckCard(card); }
         public short SetText(short card, string text) { return CheckCard(card); }
         public short SetGSMMode(short mode) { return DriverEnabled ? (short)0 : NotStarted; }
@@ -612,11 +621,11 @@ namespace voicerlibStub
         public short SetNameID(short port, string name) { return Check(port); }
         public short SendR2Command(short port, short command) { return Check(port); }
         public short SendISDNCommand(short port, short command) { return Check(port); }
-        public short CreateISDNThread(short card, short span) { return CheckCard(card); }
-        public short DestroyISDNThread(short card, short span) { return CheckCard(card); }
-        public short ConfigISDNThread(short card, short span, short option, short value) { return CheckCard(card); }
-        public short EnableISDNThread(short card, short span) { return CheckCard(card); }
-        public short DisableISDNThread(short card, short span) { return CheckCard(card); }
+        public short CreateISDNThread(short card, short span) { return CheckSpan(card, span); }
+        public short DestroyISDNThread(short card, short span) { return CheckSpan(card, span); }
+        public short ConfigISDNThread(short card, short span, short option, short value) { return CheckSpan(card, span); }
+        public short EnableISDNThread(short card, short span) { return CheckSpan(card, span); }
+        public short DisableISDNThread(short card, short span) { return CheckSpan(card, span); }
         public short CreateLoggerControl(short port, short mode) { return Check(port); }
         public short DestroyLoggerControl(short port) { return Check(port); }
         public short CreateLoggerVELRANEX(short port, short mode) { return Check(port); }

@@ -55,6 +55,22 @@ Public Module Ui
         Assert.True(caixa.Text.Contains(texto), texto & " not in:" & vbLf & caixa.Text)
     End Sub
 
+    ''' <summary>Runs the action, answering OK to each message box it shows; gives the boxes' captions.</summary>
+    Public Function Responde(ByVal acao As Action) As List(Of String)
+        Dim titulos As New List(Of String)
+        Using relogio As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler relogio.Tick, Sub()
+                                         For Each caixa In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                             titulos.Add(caixa.Text)
+                                             caixa.Close()
+                                         Next
+                                     End Sub
+            relogio.Start()
+            acao()
+        End Using
+        Return titulos
+    End Function
+
     ''' <summary>Hands the board a line from the line side, as standard input would.</summary>
     Public Sub Linha(ByVal vlib As AxvoicerlibLib.Axvoicerlib, ByVal texto As String)
         vlib.GetOcx().Line(texto)

@@ -72,6 +72,10 @@ Public Class WAVlibE1Tests
                    Log("Span: 1 ALARM_RAIS state 0")
                    Assert.Equal(Color.Black, F.lblRAIS.ForeColor)
                    Assert.Equal(Color.Red, F.lblSYNC.ForeColor)
+                   F.rbSincLinha2.Checked = True
+                   F.btnAplicarConfiguracoes.PerformClick()
+                   Log("(Porta 2) - Erro ao configurar o sincronismo como SYNC_LINE_B - Span invalido")
+                   Assert.Equal("Erro ao configurar o sincronismo", F.lblAplicarConf.Text)
                End Sub)
     End Sub
 
@@ -80,7 +84,11 @@ Public Class WAVlibE1Tests
         Ui.Run(Sub()
                    Inicia(False)
                    Log("(Porta 1) - Span 1 configurado como CPE")
+                   Assert.DoesNotContain("Span invalido", F.memStatus.Text)
                    F.tbPrincipal.SelectedTab = F.tbConfiguracoes
+                   F.txtMinDig.Text = ""
+                   Assert.Equal({"Atenção, preencha corretamente os campos"}, Responde(Sub() F.btnAplicarConfiguracoes.PerformClick()))
+                   F.txtMinDig.Text = "4"
                    F.cbPlaca2.SelectedIndex = 1
                    Assert.Equal(1, F.cbSpan2.Items.Count)
                    F.rbNET.Checked = True
@@ -178,10 +186,17 @@ Public Class WAVlibE1Tests
                    F.txtCaminhoReproducao.Text = F.txtCaminhoGravacao.Text
                    F.btnReproduzir.PerformClick()
                    Log("(Porta 1) - (OnPlayStop) - Finalizou a reprodução do arquivo")
+                   F.btnReproduzir.PerformClick()
+                   F.txtCanal.Text = ""
+                   Pump(Function() False, 1)
+                   Assert.Equal(1, F.memStatus.Text.Split(CChar(vbLf)).Count(Function(l) l.Contains("(OnPlayStop)")))
+                   F.txtCanal.Text = "1"
                    F.chkGravaTxRx.Checked = True
                    Log("(Porta 1) - Habilitou gravação de Tx e Rx")
                    F.chkGravaTxRx.Checked = False
                    Log("(Porta 1) - Desabilitou gravação de Tx e Rx")
+                   F.txtCanal.Text = "1 2"
+                   Assert.Equal({"Atenção, preencha corretamente os campos"}, Responde(Sub() F.chkGravaTxRx.Checked = True))
                End Sub)
     End Sub
 
