@@ -9,24 +9,22 @@ namespace WAVlibDiagE1
     {
         /// <summary>
         /// Switches mixed Tx and Rx recording for the channel typed in txtCanal on the current
-        /// board and span; an empty channel or format field only raises a prompt and leaves
-        /// recording unchanged.
+        /// board and span; a channel that is not a number, or an empty format field, only raises
+        /// a prompt and leaves recording unchanged.
         /// </summary>
         private void chkGravaTxRx_CheckedChanged(object sender, EventArgs e)
         {
             short nSpan;
+            short nCanal;
             short retorno = 0;
             string sFormatoAudio = "";
             
             MsgBoxResult resposta;
-            if (txtCanal.Text != "")
+            if (short.TryParse(txtCanal.Text, out nCanal))
             {
                 if (cbFormatoDeAudio.Text != "")
                 {
-                    // A channel that is not a whole number makes Convert.ToInt32 throw, and a
-                    // value above 32767 overflows the checked cast to short.
-                    nSpan = vlib.GetSpanAbsolute((short) nPlacaCorrente, (short) nSpanCorrente, 
-                        checked((short) Convert.ToInt32(txtCanal.Text)));
+                    nSpan = vlib.GetSpanAbsolute((short) nPlacaCorrente, (short) nSpanCorrente, nCanal);
                     // A zero from GetSpanAbsolute is taken as no valid channel, so nothing is sent
                     // to the library and nothing is logged.
                     if ((nSpan == 0) == false)

@@ -1,5 +1,7 @@
 using System;
 using System.Collections.Concurrent;
+using System.Collections.Generic;
+using System.Linq;
 using System.Threading;
 using System.Windows.Forms;
 using Xunit;
@@ -38,6 +40,26 @@ namespace Control.Tests
             }
             if (error != null)
                 throw new Exception(error.Message, error);
+        }
+
+        /// <summary>Runs the action, answering OK to each message box it shows; gives the boxes' captions.</summary>
+        public static List<string> Answer(Action action)
+        {
+            var captions = new List<string>();
+            using (var clock = new System.Windows.Forms.Timer { Interval = 100 })
+            {
+                clock.Tick += (s, e) =>
+                {
+                    foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList())
+                    {
+                        captions.Add(box.Text);
+                        box.Close();
+                    }
+                };
+                clock.Start();
+                action();
+            }
+            return captions;
         }
 
         /// <summary>Pumps the messages until the condition holds (5 s at most).</summary>

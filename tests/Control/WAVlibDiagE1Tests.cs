@@ -89,6 +89,8 @@ namespace Control.Tests
                 F.chkGravaTxRx.Checked = false;
                 F.chkGravaTxRx.Checked = true;
                 Assert.Equal(6, FormatRecorded(32));
+                F.txtCanal.Text = "1 2";
+                Assert.Equal(new[] { "Atenção, preencha corretamente os campos" }, Ui.Answer(() => F.chkGravaTxRx.Checked = false));
             });
         }
 
