@@ -356,13 +356,15 @@ Public Class Form1
 
 
                     'inicia a gravacao
-                    System.IO.Directory.CreateDirectory(AppDomain.CurrentDomain.BaseDirectory() & Now.ToString("dd") & Now.ToString("MM") & Now.ToString("yyyy") & "_" & Now.ToString("HH"))
+                    ' The clock is read once, so the folder made is the one the path names.
+                    Dim dtAgora As Date = Now
+                    System.IO.Directory.CreateDirectory(AppDomain.CurrentDomain.BaseDirectory() & dtAgora.ToString("dd") & dtAgora.ToString("MM") & dtAgora.ToString("yyyy") & "_" & dtAgora.ToString("HH"))
 
                     ' The folder is ddMMyyyy_HH under the program directory and the file is
                     ' port_HHmmss.wav, so port 12 at 14:05:09 writes 12_140509.wav in a folder
                     ' ending in _14. CreateDirectory above does nothing when the folder already
                     ' exists.
-                    nRet = vlib.RecordFile(e.port, AppDomain.CurrentDomain.BaseDirectory() & Now.ToString("dd") & Now.ToString("MM") & Now.ToString("yyyy") & "_" & Now.ToString("HH") & "\" & e.port & "_" & Now.ToString("HH") & Now.ToString("mm") & Now.ToString("ss") & ".wav", "")
+                    nRet = vlib.RecordFile(e.port, AppDomain.CurrentDomain.BaseDirectory() & dtAgora.ToString("dd") & dtAgora.ToString("MM") & dtAgora.ToString("yyyy") & "_" & dtAgora.ToString("HH") & "\" & e.port & "_" & dtAgora.ToString("HH") & dtAgora.ToString("mm") & dtAgora.ToString("ss") & ".wav", "")
                     If (nRet <> 0) Then
                         MostraStatus(e.port,"(OnLoggerEvent) - Nao foi possivel gravar arquivo.nRet" & nRet)
                     End If

@@ -447,11 +447,13 @@ Public Class Form1
                 'ASM: Pasta onde será gravado o arquivo'
                 'ASM: O nome da Pasta será no formato ddMMyyyy'
                 'ASM: a partir da data atual'
-                System.IO.Directory.CreateDirectory(System.AppDomain.CurrentDomain.BaseDirectory() & Now.ToString("dd") & Now.ToString("MM") & Now.ToString("yyyy"))
+                ' The clock is read once, so the folder made is the one the path names.
+                Dim dtAgora As Date = Now
+                System.IO.Directory.CreateDirectory(System.AppDomain.CurrentDomain.BaseDirectory() & dtAgora.ToString("dd") & dtAgora.ToString("MM") & dtAgora.ToString("yyyy"))
 
                 ' The file name is <port>_HHmmss.wav. Two calls on the same port within the same
                 ' second would get the same name.
-                nRet = vlib.RecordFile(e.port, System.AppDomain.CurrentDomain.BaseDirectory() & Now.ToString("dd") & Now.ToString("MM") & Now.ToString("yyyy") & "\\" & e.port & "_" & Now.ToString("HH") & Now.ToString("mm") & Now.ToString("ss") & ".wav", "")
+                nRet = vlib.RecordFile(e.port, System.AppDomain.CurrentDomain.BaseDirectory() & dtAgora.ToString("dd") & dtAgora.ToString("MM") & dtAgora.ToString("yyyy") & "\\" & e.port & "_" & dtAgora.ToString("HH") & dtAgora.ToString("mm") & dtAgora.ToString("ss") & ".wav", "")
 
                 If nRet <> 0 Then
                     MostraStatus(e.port, "(OnLoggerEvent) - Nao foi possivel gravar arquivo." & "nRet" & nRet)
