@@ -416,11 +416,11 @@ Public Class Form1
         'Convert para dBm (Real = -113 + 2 * Column)
         nRet = vlib.GSMGetSignalQuality(e.port, pStrSignal)
         sSignal = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(pStrSignal)
+        System.Runtime.InteropServices.Marshal.FreeHGlobal(pStrSignal)
         If (nRet <> 0) Then MostraRetornoGSM(e.port, nRet, "(OnGSMSignalQuality)")
         ' Example: a reading of "15" gives -113 + 2 * 15 = -83 dBm, and "0" gives -113.
         ' Convert.ToInt16 throws FormatException if the text is not a whole number.
         txtSignal.Text = CType(-113 + (2 * System.Convert.ToInt16(sSignal)), VariantType).ToString
-        System.Runtime.InteropServices.Marshal.FreeHGlobal(pStrSignal)
     End Sub
 
     ''' <summary>
@@ -881,6 +881,7 @@ Public Class Form1
             ' A flag não encontra-se como ok portanto não alcançou o Evento OnGSMReady o numero certo de vezes
             ' Porta sem o evento OnGSMReady disparado "VERDADEIRO" falso
             Module1.MostraStatus(Convert.ToInt16(txtPorta.Text), "(btnListaSMS_Click) - Evento OnGSMReady nao OK para a porta especificada")
+            System.Runtime.InteropServices.Marshal.FreeHGlobal(pStrListSMS)
             Exit Sub
         End If
 

@@ -308,6 +308,7 @@ Public Class Form1
         pBufferRetorno = AllocHGlobal(300)
         nRet = vlib.GSMGetSignalQuality(e.port, pBufferRetorno)
         bufferRetorno = PtrToStringAnsi(pBufferRetorno)
+        FreeHGlobal(pBufferRetorno)
         If nRet <> 0 Then
             MostraRetornoGSM(e.port, nRet, "(OnGSMSignalQuality)")
         End If
@@ -316,7 +317,6 @@ Public Class Form1
         ' buffer text is not a plain integer.
         Dim erro1 As VariantType = (-113 + (2 * Convert.ToInt16(bufferRetorno)))
         txtSignal.Text = erro1.ToString
-        FreeHGlobal(pBufferRetorno)
     End Sub
 
     Private Sub vlib_OnGSMSIM(ByVal sender As Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnGSMSIMEvent) Handles vlib.OnGSMSIM
