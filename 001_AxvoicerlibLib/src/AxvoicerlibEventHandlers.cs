@@ -6,18 +6,10 @@ namespace AxvoicerlibLib
     /// </summary>
     public delegate void _DvoicerlibEvents_OnErrorNodeConfigEventHandler(object sender, _DvoicerlibEvents_OnErrorNodeConfigEvent e);
 
-    /// <summary>
-    /// All handlers share the (object sender, args) shape, so one method can serve several events
-    /// if it only reads sender and treats the args by their own type.
-    /// </summary>
     public delegate void _DvoicerlibEvents_OnFaxDetectedEventHandler(object sender, _DvoicerlibEvents_OnFaxDetectedEvent e);
 
     public delegate void _DvoicerlibEvents_OnFlashDetectedEventHandler(object sender, _DvoicerlibEvents_OnFlashDetectedEvent e);
 
-    /// <summary>
-    /// GSM events carry separate argument types even when they look alike, so a handler written for
-    /// one GSM event cannot be attached to another without a matching delegate.
-    /// </summary>
     public delegate void _DvoicerlibEvents_OnGSMErrorEventHandler(object sender, _DvoicerlibEvents_OnGSMErrorEvent e);
 
     public delegate void _DvoicerlibEvents_OnGSMMemoryEventHandler(object sender, _DvoicerlibEvents_OnGSMMemoryEvent e);
@@ -36,10 +28,6 @@ namespace AxvoicerlibLib
 
     public delegate void _DvoicerlibEvents_OnGSMSMSConfirmationEventHandler(object sender, _DvoicerlibEvents_OnGSMSMSConfirmationEvent e);
 
-    /// <summary>
-    /// Received and sent SMS use distinct delegates, letting a subscriber listen for incoming
-    /// messages without also being called for its own outgoing ones.
-    /// </summary>
     public delegate void _DvoicerlibEvents_OnGSMSMSReceivedEventHandler(object sender, _DvoicerlibEvents_OnGSMSMSReceivedEvent e);
 
     public delegate void _DvoicerlibEvents_OnGSMSMSSentEventHandler(object sender, _DvoicerlibEvents_OnGSMSMSSentEvent e);
@@ -54,10 +42,6 @@ namespace AxvoicerlibLib
 
     public delegate void _DvoicerlibEvents_OnInfoReceivedEventHandler(object sender, _DvoicerlibEvents_OnInfoReceivedEvent e);
 
-    /// <summary>
-    /// Line-off and line-ready are separate delegates, so code tracking line state must subscribe
-    /// to both to see every transition.
-    /// </summary>
     public delegate void _DvoicerlibEvents_OnLineOffEventHandler(object sender, _DvoicerlibEvents_OnLineOffEvent e);
 
     public delegate void _DvoicerlibEvents_OnLineReadyEventHandler(object sender, _DvoicerlibEvents_OnLineReadyEvent e);
@@ -70,10 +54,6 @@ namespace AxvoicerlibLib
 
     public delegate void _DvoicerlibEvents_OnNameIDEventHandler(object sender, _DvoicerlibEvents_OnNameIDEvent e);
 
-    /// <summary>
-    /// Playback and recording each have start and stop delegates; a handler that pairs them must be
-    /// attached to both events to keep its state consistent.
-    /// </summary>
     public delegate void _DvoicerlibEvents_OnPlayStartEventHandler(object sender, _DvoicerlibEvents_OnPlayStartEvent e);
 
     public delegate void _DvoicerlibEvents_OnPlayStopEventHandler(object sender, _DvoicerlibEvents_OnPlayStopEvent e);
@@ -94,10 +74,6 @@ namespace AxvoicerlibLib
 
     public delegate void _DvoicerlibEvents_OnSilenceDetectedEventHandler(object sender, _DvoicerlibEvents_OnSilenceDetectedEvent e);
 
-    /// <summary>
-    /// Text is the last delegate in this set; new event signatures follow the same naming and
-    /// parameter pattern.
-    /// </summary>
     public delegate void _DvoicerlibEvents_OnTextEventHandler(object sender, _DvoicerlibEvents_OnTextEvent e);
 
     public delegate void _DvoicerlibEvents_OnAfterDialEventHandler(object sender, _DvoicerlibEvents_OnAfterDialEvent e);
