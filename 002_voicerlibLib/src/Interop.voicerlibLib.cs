@@ -138,462 +138,406 @@ namespace voicerlibLib {
         /// </summary>
         public int m_dwCookie;
         
-        /// <summary>
-        /// Every event method follows one pattern: read the field, test it for null, then invoke it
-        /// with the arguments unchanged. If the field is cleared on another thread between the test
-        /// and the call, the invocation can throw NullReferenceException. Reading the field into a
-        /// local first would remove that window.
-        /// </summary>
-        public void OnFlashDetected(System.Int16 a) {
+        public void OnFlashDetected(System.Int16 port) {
             if ((this.m_OnFlashDetectedDelegate != null)) {
-                // The handler runs on the thread the component raises the event on. An exception
-                // thrown here propagates back into the COM caller instead of being caught in this
-                // sink.
-                this.m_OnFlashDetectedDelegate(a);
-                // The return adds no behaviour, because the method ends right after the if block.
+                this.m_OnFlashDetectedDelegate(port);
                 return;
             }
         }
         
-        /// <summary>
-        /// Two-argument events pass both Int16 values through in the same order they arrive from
-        /// COM. The code gives no meaning to either value, so their interpretation belongs entirely
-        /// to the attached handler.
-        /// </summary>
-        public void OnGSMTimeout(System.Int16 a, System.Int16 b) {
+        public void OnGSMTimeout(System.Int16 port, System.Int16 state) {
             if ((this.m_OnGSMTimeoutDelegate != null)) {
-                this.m_OnGSMTimeoutDelegate(a, b);
+                this.m_OnGSMTimeoutDelegate(port, state);
                 return;
             }
         }
         
-        public void OnGSMMessage(System.Int16 a, System.Int16 b) {
+        public void OnGSMMessage(System.Int16 port, System.Int16 state) {
             if ((this.m_OnGSMMessageDelegate != null)) {
-                this.m_OnGSMMessageDelegate(a, b);
+                this.m_OnGSMMessageDelegate(port, state);
                 return;
             }
         }
         
-        public void OnGSMSMSSent(System.Int16 a) {
+        public void OnGSMSMSSent(System.Int16 port) {
             if ((this.m_OnGSMSMSSentDelegate != null)) {
-                this.m_OnGSMSMSSentDelegate(a);
+                this.m_OnGSMSMSSentDelegate(port);
                 return;
             }
         }
         
-        public void OnGSMError(System.Int16 a, System.Int16 b) {
+        public void OnGSMError(System.Int16 port, System.Int16 state) {
             if ((this.m_OnGSMErrorDelegate != null)) {
-                this.m_OnGSMErrorDelegate(a, b);
+                this.m_OnGSMErrorDelegate(port, state);
                 return;
             }
         }
         
-        public void OnGSMSMSReceived(System.Int16 a) {
+        public void OnGSMSMSReceived(System.Int16 port) {
             if ((this.m_OnGSMSMSReceivedDelegate != null)) {
-                this.m_OnGSMSMSReceivedDelegate(a);
+                this.m_OnGSMSMSReceivedDelegate(port);
                 return;
             }
         }
         
-        public void OnGSMReady(System.Int16 a, System.Int16 b) {
+        public void OnGSMReady(System.Int16 port, System.Int16 state) {
             if ((this.m_OnGSMReadyDelegate != null)) {
-                this.m_OnGSMReadyDelegate(a, b);
+                this.m_OnGSMReadyDelegate(port, state);
                 return;
             }
         }
         
-        public void OnGSMSignalQuality(System.Int16 a) {
+        public void OnGSMSignalQuality(System.Int16 port) {
             if ((this.m_OnGSMSignalQualityDelegate != null)) {
-                this.m_OnGSMSignalQualityDelegate(a);
+                this.m_OnGSMSignalQualityDelegate(port);
                 return;
             }
         }
         
-        public void OnGSMReturnOK(System.Int16 a, System.Int16 b) {
+        public void OnGSMReturnOK(System.Int16 port, System.Int16 state) {
             if ((this.m_OnGSMReturnOKDelegate != null)) {
-                this.m_OnGSMReturnOKDelegate(a, b);
+                this.m_OnGSMReturnOKDelegate(port, state);
                 return;
             }
         }
         
-        public void OnGSMOtherCall(System.Int16 a) {
+        public void OnGSMOtherCall(System.Int16 port) {
             if ((this.m_OnGSMOtherCallDelegate != null)) {
-                this.m_OnGSMOtherCallDelegate(a);
+                this.m_OnGSMOtherCallDelegate(port);
                 return;
             }
         }
         
-        public void OnGSMMemory(System.Int16 a) {
+        public void OnGSMMemory(System.Int16 port) {
             if ((this.m_OnGSMMemoryDelegate != null)) {
-                this.m_OnGSMMemoryDelegate(a);
+                this.m_OnGSMMemoryDelegate(port);
                 return;
             }
         }
         
-        public void OnGSMMemoryFull(System.Int16 a) {
+        public void OnGSMMemoryFull(System.Int16 port) {
             if ((this.m_OnGSMMemoryFullDelegate != null)) {
-                this.m_OnGSMMemoryFullDelegate(a);
+                this.m_OnGSMMemoryFullDelegate(port);
                 return;
             }
         }
         
-        public void OnCallProgressTimeout(System.Int16 a) {
+        public void OnCallProgressTimeout(System.Int16 port) {
             if ((this.m_OnCallProgressTimeoutDelegate != null)) {
-                this.m_OnCallProgressTimeoutDelegate(a);
+                this.m_OnCallProgressTimeoutDelegate(port);
                 return;
             }
         }
         
-        public void OnMailBoxDetected(System.Int16 a, System.Int16 b) {
+        public void OnMailBoxDetected(System.Int16 port, System.Int16 status) {
             if ((this.m_OnMailBoxDetectedDelegate != null)) {
-                this.m_OnMailBoxDetectedDelegate(a, b);
+                this.m_OnMailBoxDetectedDelegate(port, status);
                 return;
             }
         }
         
-        public void OnGSMSIM(System.Int16 a, System.Int16 b) {
+        public void OnGSMSIM(System.Int16 port, System.Int16 state) {
             if ((this.m_OnGSMSIMDelegate != null)) {
-                this.m_OnGSMSIMDelegate(a, b);
+                this.m_OnGSMSIMDelegate(port, state);
                 return;
             }
         }
         
-        public void OnGSMSMSConfirmation(System.Int16 a) {
+        public void OnGSMSMSConfirmation(System.Int16 port) {
             if ((this.m_OnGSMSMSConfirmationDelegate != null)) {
-                this.m_OnGSMSMSConfirmationDelegate(a);
+                this.m_OnGSMSMSConfirmationDelegate(port);
                 return;
             }
         }
         
-        public void OnChannel(System.Int16 a, System.Int16 b) {
+        public void OnChannel(System.Int16 oldPort, System.Int16 newPort) {
             if ((this.m_OnChannelDelegate != null)) {
-                this.m_OnChannelDelegate(a, b);
+                this.m_OnChannelDelegate(oldPort, newPort);
                 return;
             }
         }
         
-        /// <summary>
-        /// The string argument is passed to the handler exactly as marshalled from COM. This sink
-        /// does not check it, so the handler has to cope with null or empty text.
-        /// </summary>
-        public void OnNameID(System.Int16 a, string b) {
+        public void OnNameID(System.Int16 port, string name) {
             if ((this.m_OnNameIDDelegate != null)) {
-                this.m_OnNameIDDelegate(a, b);
+                this.m_OnNameIDDelegate(port, name);
                 return;
             }
         }
         
-        public void OnText(System.Int16 a) {
+        public void OnText(System.Int16 port) {
             if ((this.m_OnTextDelegate != null)) {
-                this.m_OnTextDelegate(a);
+                this.m_OnTextDelegate(port);
                 return;
             }
         }
         
-        public void OnReverseCharging(System.Int16 a) {
+        public void OnReverseCharging(System.Int16 port) {
             if ((this.m_OnReverseChargingDelegate != null)) {
-                this.m_OnReverseChargingDelegate(a);
+                this.m_OnReverseChargingDelegate(port);
                 return;
             }
         }
         
-        /// <summary>
-        /// All four Int16 values are forwarded positionally. Reordering the parameters here or in
-        /// the delegate type would silently swap their meanings, because every argument has the
-        /// same type and no compiler error would result.
-        /// </summary>
-        public void OnErrorNodeConfig(System.Int16 a, System.Int16 b, System.Int16 c, System.Int16 d) {
+        public void OnErrorNodeConfig(System.Int16 card, System.Int16 span, System.Int16 alarmCode, System.Int16 alarmData) {
             if ((this.m_OnErrorNodeConfigDelegate != null)) {
-                this.m_OnErrorNodeConfigDelegate(a, b, c, d);
+                this.m_OnErrorNodeConfigDelegate(card, span, alarmCode, alarmData);
                 return;
             }
         }
         
-        /// <summary>
-        /// The three Int16 values are forwarded in their original positions, and the same rule
-        /// about reordering applies.
-        /// </summary>
-        public void OnISDNError(System.Int16 a, System.Int16 b, System.Int16 c) {
+        public void OnISDNError(System.Int16 card, System.Int16 span, System.Int16 errorCode) {
             if ((this.m_OnISDNErrorDelegate != null)) {
-                this.m_OnISDNErrorDelegate(a, b, c);
+                this.m_OnISDNErrorDelegate(card, span, errorCode);
                 return;
             }
         }
         
-        public void OnAfterHangUp(System.Int16 a) {
+        public void OnAfterHangUp(System.Int16 port) {
             if ((this.m_OnAfterHangUpDelegate != null)) {
-                this.m_OnAfterHangUpDelegate(a);
+                this.m_OnAfterHangUpDelegate(port);
                 return;
             }
         }
         
-        public void OnGSMUSSDReceived(System.Int16 a) {
+        public void OnGSMUSSDReceived(System.Int16 port) {
             if ((this.m_OnGSMUSSDReceivedDelegate != null)) {
-                this.m_OnGSMUSSDReceivedDelegate(a);
+                this.m_OnGSMUSSDReceivedDelegate(port);
                 return;
             }
         }
         
-        public void OnInfoReceived(System.Int16 a, System.Int16 b, System.Int16 c) {
+        public void OnInfoReceived(System.Int16 card, System.Int16 infoCode, System.Int16 infoData) {
             if ((this.m_OnInfoReceivedDelegate != null)) {
-                this.m_OnInfoReceivedDelegate(a, b, c);
+                this.m_OnInfoReceivedDelegate(card, infoCode, infoData);
                 return;
             }
         }
         
-        public void OnAfterPickup(System.Int16 a) {
+        public void OnAfterPickup(System.Int16 port) {
             if ((this.m_OnAfterPickupDelegate != null)) {
-                this.m_OnAfterPickupDelegate(a);
+                this.m_OnAfterPickupDelegate(port);
                 return;
             }
         }
         
-        public void OnBusyDetected(System.Int16 a) {
+        public void OnBusyDetected(System.Int16 port) {
             if ((this.m_OnBusyDetectedDelegate != null)) {
-                this.m_OnBusyDetectedDelegate(a);
+                this.m_OnBusyDetectedDelegate(port);
                 return;
             }
         }
         
-        public void OnAfterDial(System.Int16 a) {
+        public void OnAfterDial(System.Int16 port) {
             if ((this.m_OnAfterDialDelegate != null)) {
-                this.m_OnAfterDialDelegate(a);
+                this.m_OnAfterDialDelegate(port);
                 return;
             }
         }
         
-        public void OnRingDetected(System.Int16 a) {
+        public void OnRingDetected(System.Int16 port) {
             if ((this.m_OnRingDetectedDelegate != null)) {
-                this.m_OnRingDetectedDelegate(a);
+                this.m_OnRingDetectedDelegate(port);
                 return;
             }
         }
         
-        public void OnLineReady(System.Int16 a) {
+        public void OnLineReady(System.Int16 port) {
             if ((this.m_OnLineReadyDelegate != null)) {
-                this.m_OnLineReadyDelegate(a);
+                this.m_OnLineReadyDelegate(port);
                 return;
             }
         }
         
-        public void OnLineOff(System.Int16 a) {
+        public void OnLineOff(System.Int16 port) {
             if ((this.m_OnLineOffDelegate != null)) {
-                this.m_OnLineOffDelegate(a);
+                this.m_OnLineOffDelegate(port);
                 return;
             }
         }
         
-        public void OnCalling(System.Int16 a) {
+        public void OnCalling(System.Int16 port) {
             if ((this.m_OnCallingDelegate != null)) {
-                this.m_OnCallingDelegate(a);
+                this.m_OnCallingDelegate(port);
                 return;
             }
         }
         
-        public void OnDialToneDetected(System.Int16 a) {
+        public void OnDialToneDetected(System.Int16 port) {
             if ((this.m_OnDialToneDetectedDelegate != null)) {
-                this.m_OnDialToneDetectedDelegate(a);
+                this.m_OnDialToneDetectedDelegate(port);
                 return;
             }
         }
         
-        public void OnDigitDetected(System.Int16 a, System.Int16 b) {
+        public void OnDigitDetected(System.Int16 port, System.Int16 digit) {
             if ((this.m_OnDigitDetectedDelegate != null)) {
-                this.m_OnDigitDetectedDelegate(a, b);
+                this.m_OnDigitDetectedDelegate(port, digit);
                 return;
             }
         }
         
-        public void OnAnswerDetected(System.Int16 a, System.Int16 b) {
+        public void OnAnswerDetected(System.Int16 port, System.Int16 answerType) {
             if ((this.m_OnAnswerDetectedDelegate != null)) {
-                this.m_OnAnswerDetectedDelegate(a, b);
+                this.m_OnAnswerDetectedDelegate(port, answerType);
                 return;
             }
         }
         
-        public void OnDigitsReceived(System.Int16 a, System.Int16 b) {
+        public void OnDigitsReceived(System.Int16 port, System.Int16 status) {
             if ((this.m_OnDigitsReceivedDelegate != null)) {
-                this.m_OnDigitsReceivedDelegate(a, b);
+                this.m_OnDigitsReceivedDelegate(port, status);
                 return;
             }
         }
         
-        public void OnFaxDetected(System.Int16 a) {
+        public void OnFaxDetected(System.Int16 port) {
             if ((this.m_OnFaxDetectedDelegate != null)) {
-                this.m_OnFaxDetectedDelegate(a);
+                this.m_OnFaxDetectedDelegate(port);
                 return;
             }
         }
         
-        public void OnAfterFlash(System.Int16 a) {
+        public void OnAfterFlash(System.Int16 port) {
             if ((this.m_OnAfterFlashDelegate != null)) {
-                this.m_OnAfterFlashDelegate(a);
+                this.m_OnAfterFlashDelegate(port);
                 return;
             }
         }
         
-        public void OnPlayStop(System.Int16 a, System.Int16 b) {
+        public void OnPlayStop(System.Int16 port, System.Int16 stopStatus) {
             if ((this.m_OnPlayStopDelegate != null)) {
-                this.m_OnPlayStopDelegate(a, b);
+                this.m_OnPlayStopDelegate(port, stopStatus);
                 return;
             }
         }
         
-        public void OnE1StateChange(System.Int16 a, System.Int16 b) {
+        public void OnE1StateChange(System.Int16 port, System.Int16 state) {
             if ((this.m_OnE1StateChangeDelegate != null)) {
-                this.m_OnE1StateChangeDelegate(a, b);
+                this.m_OnE1StateChangeDelegate(port, state);
                 return;
             }
         }
         
-        public void OnE1GroupB(System.Int16 a, System.Int16 b) {
+        public void OnE1GroupB(System.Int16 port, System.Int16 groupB) {
             if ((this.m_OnE1GroupBDelegate != null)) {
-                this.m_OnE1GroupBDelegate(a, b);
+                this.m_OnE1GroupBDelegate(port, groupB);
                 return;
             }
         }
         
-        public void OnPlayStart(System.Int16 a) {
+        public void OnPlayStart(System.Int16 port) {
             if ((this.m_OnPlayStartDelegate != null)) {
-                this.m_OnPlayStartDelegate(a);
+                this.m_OnPlayStartDelegate(port);
                 return;
             }
         }
         
-        /// <summary>
-        /// The string sits in the middle of the argument list, between two Int16 values. The
-        /// delegate must keep this exact order to match the COM interface signature.
-        /// </summary>
-        public void OnMenu(System.Int16 a, string b, System.Int16 c) {
+        public void OnMenu(System.Int16 port, string menu, System.Int16 option) {
             if ((this.m_OnMenuDelegate != null)) {
-                this.m_OnMenuDelegate(a, b, c);
+                this.m_OnMenuDelegate(port, menu, option);
                 return;
             }
         }
         
-        /// <summary>
-        /// The argument order matches OnMenu: Int16, string, Int16.
-        /// </summary>
-        public void OnPrompt(System.Int16 a, string b, System.Int16 c) {
+        public void OnPrompt(System.Int16 port, string prompt, System.Int16 option) {
             if ((this.m_OnPromptDelegate != null)) {
-                this.m_OnPromptDelegate(a, b, c);
+                this.m_OnPromptDelegate(port, prompt, option);
                 return;
             }
         }
         
-        public void OnR2Received(System.Int16 a, System.Int16 b) {
+        public void OnR2Received(System.Int16 port, System.Int16 signal) {
             if ((this.m_OnR2ReceivedDelegate != null)) {
-                this.m_OnR2ReceivedDelegate(a, b);
+                this.m_OnR2ReceivedDelegate(port, signal);
                 return;
             }
         }
         
-        /// <summary>
-        /// The caller text is forwarded without any trimming or validation, and a null or empty
-        /// value reaches the handler unchanged.
-        /// </summary>
-        public void OnCallerID(System.Int16 a, string b) {
+        public void OnCallerID(System.Int16 port, string number) {
             if ((this.m_OnCallerIDDelegate != null)) {
-                this.m_OnCallerIDDelegate(a, b);
+                this.m_OnCallerIDDelegate(port, number);
                 return;
             }
         }
         
-        public void OnRecordStart(System.Int16 a) {
+        public void OnRecordStart(System.Int16 port) {
             if ((this.m_OnRecordStartDelegate != null)) {
-                this.m_OnRecordStartDelegate(a);
+                this.m_OnRecordStartDelegate(port);
                 return;
             }
         }
         
-        public void OnRecordStop(System.Int16 a, System.Int16 b) {
+        public void OnRecordStop(System.Int16 port, System.Int16 stopStatus) {
             if ((this.m_OnRecordStopDelegate != null)) {
-                this.m_OnRecordStopDelegate(a, b);
+                this.m_OnRecordStopDelegate(port, stopStatus);
                 return;
             }
         }
         
-        /// <summary>
-        /// This is the only event whose second argument is an int rather than Int16. The delegate
-        /// type must use int as well, or the signature will no longer match the COM interface.
-        /// </summary>
-        public void OnRecording(System.Int16 a, int b) {
+        public void OnRecording(System.Int16 port, int elapsedTime) {
             if ((this.m_OnRecordingDelegate != null)) {
-                this.m_OnRecordingDelegate(a, b);
+                this.m_OnRecordingDelegate(port, elapsedTime);
                 return;
             }
         }
         
-        public void OnCallStateChange(System.Int16 a, System.Int16 b) {
+        public void OnCallStateChange(System.Int16 port, System.Int16 state) {
             if ((this.m_OnCallStateChangeDelegate != null)) {
-                this.m_OnCallStateChangeDelegate(a, b);
+                this.m_OnCallStateChangeDelegate(port, state);
                 return;
             }
         }
         
-        public void OnAfterMakeCall(System.Int16 a, System.Int16 b) {
+        public void OnAfterMakeCall(System.Int16 port, System.Int16 status) {
             if ((this.m_OnAfterMakeCallDelegate != null)) {
-                this.m_OnAfterMakeCallDelegate(a, b);
+                this.m_OnAfterMakeCallDelegate(port, status);
                 return;
             }
         }
         
-        public void OnLoggerEvent(System.Int16 a, System.Int16 b) {
+        public void OnLoggerEvent(System.Int16 port, System.Int16 loggerStatus) {
             if ((this.m_OnLoggerEventDelegate != null)) {
-                this.m_OnLoggerEventDelegate(a, b);
+                this.m_OnLoggerEventDelegate(port, loggerStatus);
                 return;
             }
         }
         
-        /// <summary>
-        /// The four Int16 values are forwarded positionally, like OnErrorNodeConfig.
-        /// </summary>
-        public void OnE1Alarm(System.Int16 a, System.Int16 b, System.Int16 c, System.Int16 d) {
+        public void OnE1Alarm(System.Int16 card, System.Int16 e1Id, System.Int16 alarmCode, System.Int16 alarmData) {
             if ((this.m_OnE1AlarmDelegate != null)) {
-                this.m_OnE1AlarmDelegate(a, b, c, d);
+                this.m_OnE1AlarmDelegate(card, e1Id, alarmCode, alarmData);
                 return;
             }
         }
         
-        public void OnErrorDetected(System.Int16 a, System.Int16 b) {
+        public void OnErrorDetected(System.Int16 card, System.Int16 errorCode) {
             if ((this.m_OnErrorDetectedDelegate != null)) {
-                this.m_OnErrorDetectedDelegate(a, b);
+                this.m_OnErrorDetectedDelegate(card, errorCode);
                 return;
             }
         }
         
-        /// <summary>
-        /// The three Int16 values are forwarded positionally.
-        /// </summary>
-        public void OnE1FramerResponse(System.Int16 a, System.Int16 b, System.Int16 c) {
+        public void OnE1FramerResponse(System.Int16 card, System.Int16 e1Id, System.Int16 response) {
             if ((this.m_OnE1FramerResponseDelegate != null)) {
-                this.m_OnE1FramerResponseDelegate(a, b, c);
+                this.m_OnE1FramerResponseDelegate(card, e1Id, response);
                 return;
             }
         }
         
-        public void OnAudioSignalDetected(System.Int16 a, System.Int16 b) {
+        public void OnAudioSignalDetected(System.Int16 port, System.Int16 signalCode) {
             if ((this.m_OnAudioSignalDetectedDelegate != null)) {
-                this.m_OnAudioSignalDetectedDelegate(a, b);
+                this.m_OnAudioSignalDetectedDelegate(port, signalCode);
                 return;
             }
         }
         
-        public void OnSilenceDetected(System.Int16 a, System.Int16 b) {
+        public void OnSilenceDetected(System.Int16 port, System.Int16 status) {
             if ((this.m_OnSilenceDetectedDelegate != null)) {
-                this.m_OnSilenceDetectedDelegate(a, b);
+                this.m_OnSilenceDetectedDelegate(port, status);
                 return;
             }
         }
         
-        /// <summary>
-        /// The constructor is internal, so only code in this assembly can create the sink. It
-        /// starts with a zero cookie and no handlers, meaning every event is ignored until a
-        /// delegate is assigned. The explicit null assignments only restate the CLR defaults.
-        /// </summary>
         internal _DvoicerlibEvents_SinkHelper() {
-            // Zero is the starting value before any connection exists, and it is the value a
-            // caller can test to tell whether this sink was ever advised.
             this.m_dwCookie = 0;
             this.m_OnFlashDetectedDelegate = null;
             this.m_OnGSMTimeoutDelegate = null;
