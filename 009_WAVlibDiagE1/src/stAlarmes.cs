@@ -1,9 +1,5 @@
 namespace WAVlibDiagE1
 {
-    using AxvoicerlibLib;
-    using System.Runtime.CompilerServices;
-    using System.Windows.Forms;
-
     /// <summary>
     /// Per-alarm pairs of a state and a counter, one pair for each E1 alarm type.
     /// </summary>

@@ -19,10 +19,9 @@ namespace WAVlibDiagE1.My.Resources
         {
             get
             {
-                if (object.ReferenceEquals(resourceMan, null))
+                if (resourceMan == null)
                 {
-                    ResourceManager manager = new ResourceManager("WAVlibDiagE1.Resources", typeof(Resources).Assembly);
-                    resourceMan = manager;
+                    resourceMan = new ResourceManager("WAVlibDiagE1.Resources", typeof(Resources).Assembly);
                 }
                 return resourceMan;
             }

@@ -1,9 +1,9 @@
 namespace WAVlibDiagE1
 {
     using Microsoft.VisualBasic;
-    using Microsoft.VisualBasic.CompilerServices;
     using System;
     using System.Windows.Forms;
+    using voicerlibLib;
 
     public partial class Form1 : Form
     {
@@ -17,7 +17,6 @@ namespace WAVlibDiagE1
             short nSpan;
             short nCanal;
             short retorno = 0;
-            string sFormatoAudio = "";
             
             MsgBoxResult resposta;
             if (short.TryParse(txtCanal.Text, out nCanal))
@@ -27,77 +26,49 @@ namespace WAVlibDiagE1
                     nSpan = vlib.GetSpanAbsolute((short) nPlacaCorrente, (short) nSpanCorrente, nCanal);
                     // A zero from GetSpanAbsolute is taken as no valid channel, so nothing is sent
                     // to the library and nothing is logged.
-                    if ((nSpan == 0) == false)
+                    if (nSpan != 0)
                     {
                         if (chkGravaTxRx.Checked)
                         {
-                            // Combo indices 0 to 4 map to library format codes 0, 2, 3, 4 and 5,
-                            // so code 1 is never requested; any other index leaves the format
-                            // unchanged.
+                            // Combo indices 0 to 4 follow the order of pvFileFormat; any other
+                            // index leaves the format unchanged.
                             switch (cbFormatoDeAudio.SelectedIndex)
                             {
                                 case 0:
                                     // A failed format call is only logged; the Tx and Rx mix below
                                     // is still enabled.
-                                    retorno = vlib.SetRecordFormat(nSpan, 0);
+                                    retorno = vlib.SetRecordFormat(nSpan, (short) pvFileFormat.ffWaveULaw);
                                     if (retorno != 0)
-                                        Module1.MostraStatus(nSpan, (int) retorno,
+                                        Module1.MostraStatus(nSpan, retorno,
                                             "Erro ao setar formato de gravação WaveULaw");
-                                    else
-                                    {
-                                        // sFormatoAudio is set only here and in the other cases,
-                                        // and nothing else in this method reads it.
-                                        sFormatoAudio = "WaveULaw";
-                                    }
-
                                     break;
                                 
                                 case 1:
-                                    retorno = vlib.SetRecordFormat(nSpan, 2);
+                                    retorno = vlib.SetRecordFormat(nSpan, (short) pvFileFormat.ffWavePCM);
                                     if (retorno != 0)
-                                        Module1.MostraStatus(nSpan, (int) retorno, 
+                                        Module1.MostraStatus(nSpan, retorno, 
                                             "Erro ao setar formato de gravação WavePCM");
-                                    else
-                                    {
-                                        sFormatoAudio = "WavePCM";
-                                    }
-
                                     break;
                                 
                                 case 2:
-                                    retorno = vlib.SetRecordFormat(nSpan, 3);
+                                    retorno = vlib.SetRecordFormat(nSpan, (short) pvFileFormat.ffGsm610);
                                     if (retorno != 0)
-                                        Module1.MostraStatus(nSpan, (int) retorno, 
+                                        Module1.MostraStatus(nSpan, retorno, 
                                             "Erro ao setar formato de gravação GSM");
-                                    else
-                                    {
-                                        sFormatoAudio = "GSM";
-                                    }
-
                                     break;
                                 
                                 case 3:
-                                    retorno = vlib.SetRecordFormat(nSpan, 4);
+                                    retorno = vlib.SetRecordFormat(nSpan, (short) pvFileFormat.ffWaveALaw);
                                     if (retorno != 0)
-                                        Module1.MostraStatus(nSpan, (int) retorno, 
+                                        Module1.MostraStatus(nSpan, retorno, 
                                             "Erro ao setar formato de gravação WaveALaw");
-                                    else
-                                    {
-                                        sFormatoAudio = "WaveALaw";
-                                    }
-
                                     break;
                                 
                                 case 4:
-                                    retorno = vlib.SetRecordFormat(nSpan, 5);
+                                    retorno = vlib.SetRecordFormat(nSpan, (short) pvFileFormat.ffWave49);
                                     if (retorno != 0)
-                                        Module1.MostraStatus(nSpan, (int) retorno,
+                                        Module1.MostraStatus(nSpan, retorno,
                                             "Erro ao setar formato de gravação Wave49");
-                                    else
-                                    {
-                                        sFormatoAudio = "Wave49";
-                                    }
-
                                     break;
                             }
 
@@ -105,7 +76,7 @@ namespace WAVlibDiagE1
                             // format just set, or with the previous one if setting it failed.
                             retorno = vlib.TxRxMixEnable(nSpan, 1);
                             if (retorno != 0)
-                                Module1.MostraStatus(nSpan, (int) retorno, "Erro ao habilitar gravação de Tx e Rx");
+                                Module1.MostraStatus(nSpan, retorno, "Erro ao habilitar gravação de Tx e Rx");
                             else
                             {
                                 Module1.MostraStatus(nSpan, "Habilitou gravação de Tx e Rx");
@@ -117,7 +88,7 @@ namespace WAVlibDiagE1
                             // format as it was.
                             retorno = vlib.TxRxMixEnable(nSpan, 0);
                             if (retorno != 0)
-                                Module1.MostraStatus(nSpan, (int) retorno, "Erro ao desabilitar gravação de Tx e Rx");
+                                Module1.MostraStatus(nSpan, retorno, "Erro ao desabilitar gravação de Tx e Rx");
                             else
                             {
                                 Module1.MostraStatus(nSpan, "Desabilitou gravação de Tx e Rx");
@@ -149,22 +120,22 @@ namespace WAVlibDiagE1
         /// </summary>
         private void vlib_OnInfoReceived(object sender, AxvoicerlibLib._DvoicerlibEvents_OnInfoReceivedEvent e)
         {
-            // Subtracting one maps info code 1 to the firmware version and code 2 to the
-            // echo-canceller count; other codes are ignored.
-            switch (e.infoCode - 1)
+            // Info code 1 is the firmware version and code 2 the echo-canceller count; other codes
+            // are ignored.
+            switch (e.infoCode)
             {
-                case 0:
+                case 1:
                     // The version is shown in hex with an H suffix, so 0x1A2 becomes "1A2H".
-                    sInfo[(int) e.card] = sInfo[(int) e.card] + "Card Firmware Version: " +
+                    sInfo[e.card] = sInfo[e.card] + "Card Firmware Version: " +
                                           Conversion.Hex(e.infoData) + "H";
                     memCardInfo.Clear();
                     memCardInfo.Text = sInfo[nPlacaCorrente];
                     break;
                 
-                case 1:
+                case 2:
                     // The count starts with a line break so it sits under the firmware line when
                     // code 1 arrived first.
-                    sInfo[(int) e.card] = sInfo[(int) e.card] + "\r\nCard LEC Count: " + Conversions.ToString((int) e.infoData);
+                    sInfo[e.card] = sInfo[e.card] + "\r\nCard LEC Count: " + e.infoData.ToString();
                     memCardInfo.Clear();
                     memCardInfo.Text = sInfo[nPlacaCorrente];
                     break;
