@@ -345,10 +345,10 @@ Partial Public Class Form1
     ''' the text box.
     ''' </summary>
     Private Sub txtNumerosRecebidos_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumerosRecebidos.KeyPress
-        Dim A As Short
-        A = Asc(e.KeyChar)
-        A = SoNumeros(A)
-        If A = 0 Then e.Handled = True
+        Dim KeyAscii As Short
+        KeyAscii = Asc(e.KeyChar)
+        KeyAscii = SoNumeros(KeyAscii)
+        If KeyAscii = 0 Then e.Handled = True
     End Sub
 
     Private Sub btnAplicarConfiguracoes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAplicarConfiguracoes.Click
@@ -533,7 +533,7 @@ Partial Public Class Form1
 
                     ' Configuração do Group II
                     If txtGroup2.Text <> "" Then
-                        ret = vlib.ConfigE1Thread(j, MAXCARD, Convert.ToInt16(txtGroup2.Text))
+                        ret = vlib.ConfigE1Thread(j, 10, Convert.ToInt16(txtGroup2.Text))
                         If ret <> 0 Then
                             MostraStatus(j, ret, "Erro ao configurar Group II")
                             lblAplicarConf.Text = "Erro ao configurar Group II"
@@ -595,7 +595,7 @@ Partial Public Class Form1
                 ' Option 0 selects the side of the link: 1 for CPE, 0 for NET. If neither button
                 ' is checked, this option is not sent.
                 If rbCPE.Checked = True Then
-                    vlib.ConfigISDNThread(card, span, 0, 1)
+                    vlib.ConfigISDNThread(card, span, 0, TipoISDNThread.ISDN_SWITCH_TYPE_CPE)
                     MostraStatus(card, "Placa: " & cbPlaca2.Text.Trim() & " Span: " & cbSpan2.Text.Trim() & " configurado como CPE")
 
                 ElseIf rbNET.Checked = True Then

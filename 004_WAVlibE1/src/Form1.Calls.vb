@@ -43,55 +43,53 @@ Partial Public Class Form1
 #Region "Botões"
 
     Private Sub btnGravar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGravar.Click
-        Dim ret As Short
+        Dim nPorta As Short
         Dim retorno As Short
         Dim nCanal As Short
         Dim formato As String = ""
-        Dim nPorta As Integer
         If Short.TryParse(txtCanal.Text, nCanal) Then
             If txtCaminhoGravacao.Text <> "" Then
                 If cbFormatoDeAudio.Text <> "" Then
                     ' GetSpanAbsolute maps board, span and channel to one absolute port. A result
                     ' of 0 means there is no such port, and then nothing below runs and nothing is
                     ' logged.
-                    ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
-                    If ret <> 0 Then
-                        ' The combo index maps to a library format code: 0→0, 1→2, 2→3, 3→4, 4→5,
-                        ' so code 1 is never sent. The combo items must stay in this order or the
-                        ' wrong format is set.
+                    nPorta = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
+                    If nPorta <> 0 Then
+                        ' The combo items follow the order of pvFileFormat; they must stay in this
+                        ' order or the wrong format is set.
                         Select Case cbFormatoDeAudio.SelectedIndex
                             Case 0
-                                retorno = vlib.SetRecordFormat(ret, 0)
+                                retorno = vlib.SetRecordFormat(nPorta, pvFileFormat.ffWaveULaw)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de gravação WaveULaw")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de gravação WaveULaw")
                                 Else
                                     formato = "WaveULaw"
                                 End If
                             Case 1
-                                retorno = vlib.SetRecordFormat(ret, 2)
+                                retorno = vlib.SetRecordFormat(nPorta, pvFileFormat.ffWavePCM)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de gravação WavePCM")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de gravação WavePCM")
                                 Else
                                     formato = "WavePCM"
                                 End If
                             Case 2
-                                retorno = vlib.SetRecordFormat(ret, 3)
+                                retorno = vlib.SetRecordFormat(nPorta, pvFileFormat.ffGsm610)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de gravação GSM")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de gravação GSM")
                                 Else
                                     formato = "GSM"
                                 End If
                             Case 3
-                                retorno = vlib.SetRecordFormat(ret, 4)
+                                retorno = vlib.SetRecordFormat(nPorta, pvFileFormat.ffWaveALaw)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de gravação WaveALaw")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de gravação WaveALaw")
                                 Else
                                     formato = "WaveALaw"
                                 End If
                             Case 4
-                                retorno = vlib.SetRecordFormat(ret, 5)
+                                retorno = vlib.SetRecordFormat(nPorta, pvFileFormat.ffWave49)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de gravação Wave49")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de gravação Wave49")
                                 Else
                                     formato = "Wave49"
                                 End If
@@ -99,41 +97,41 @@ Partial Public Class Form1
                         ' formato is filled only when SetRecordFormat returned 0, so a failed
                         ' format call gets no success line.
                         If formato <> "" Then
-                            MostraStatus(ret, "Setou o fomato de gravação como " & formato)
+                            MostraStatus(nPorta, "Setou o fomato de gravação como " & formato)
                         End If
 
                         ' The input buffer is enabled before RecordFile, and the stop button
                         ' disables it again. Recording is attempted even when the format or buffer
                         ' call failed.
-                        retorno = vlib.EnableInputBuffer(ret, 1)
+                        retorno = vlib.EnableInputBuffer(nPorta, 1)
                         If retorno <> 0 Then
-                            MostraStatus(ret, retorno, "Erro ao habilitar InputBuffer")
+                            MostraStatus(nPorta, retorno, "Erro ao habilitar InputBuffer")
                         End If
 
-                        retorno = vlib.RecordFile(ret, txtCaminhoGravacao.Text, "")
+                        retorno = vlib.RecordFile(nPorta, txtCaminhoGravacao.Text, "")
                         If retorno <> 0 Then
-                            MostraStatus(ret, retorno, "Erro ao gravar arquivo")
+                            MostraStatus(nPorta, retorno, "Erro ao gravar arquivo")
                         Else
-                            MostraStatus(ret, "Iniciou gravação com sucesso")
+                            MostraStatus(nPorta, "Iniciou gravação com sucesso")
                         End If
                     End If
                 Else
-                    ' An OK-only MsgBox returns 1, so focus always moves to the empty field.
-                    If (MsgBox("Insira o formato do arquivo", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                    ' An OK-only MsgBox always returns Ok, so focus moves to the empty field.
+                    If (MsgBox("Insira o formato do arquivo", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                         cbFormatoDeAudio.Focus()
                     Else
 
                     End If
                 End If
             Else
-                If (MsgBox("Insira o caminho do arquivo", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                If (MsgBox("Insira o caminho do arquivo", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                     txtCaminhoGravacao.Focus()
                 Else
 
                 End If
             End If
         Else
-            If (MsgBox("Insira o canal que deseja gravar", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+            If (MsgBox("Insira o canal que deseja gravar", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                 txtCanal.Focus()
             Else
 
@@ -142,30 +140,30 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnPararGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPararGravacao.Click
-        Dim ret As Short
+        Dim nPorta As Short
         Dim retorno As Short
         Dim nCanal As Short
         If Short.TryParse(txtCanal.Text, nCanal) Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
-            If ret <> 0 Then
+            nPorta = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
+            If nPorta <> 0 Then
                 ' Stopping and releasing the input buffer happen only while IsRecording is true.
                 ' Otherwise the click does nothing and logs nothing.
-                If vlib.IsRecording(ret) Then
-                    retorno = vlib.StopRecordFile(ret)
+                If vlib.IsRecording(nPorta) Then
+                    retorno = vlib.StopRecordFile(nPorta)
                     If retorno <> 0 Then
-                        MostraStatus(ret, retorno, "Erro ao parar gravação")
+                        MostraStatus(nPorta, retorno, "Erro ao parar gravação")
                     Else
-                        MostraStatus(ret, "Parou a gravação com sucesso ")
+                        MostraStatus(nPorta, "Parou a gravação com sucesso ")
                     End If
 
-                    retorno = vlib.DisableInputBuffer(ret)
+                    retorno = vlib.DisableInputBuffer(nPorta)
                     If retorno <> 0 Then
-                        MostraStatus(ret, retorno, "Erro ao desabilitar InputBuffer")
+                        MostraStatus(nPorta, retorno, "Erro ao desabilitar InputBuffer")
                     End If
                 End If
             End If
         Else
-            If (MsgBox("Insira o canal que deseja parar de gravar", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+            If (MsgBox("Insira o canal que deseja parar de gravar", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                 txtCanal.Focus()
             Else
 
@@ -174,34 +172,34 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnAtender_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtender.Click
-        Dim ret As Short
+        Dim nPorta As Short
         Dim retorno As Short = 0
         Dim nCanal As Short
         If Short.TryParse(txtCanal.Text, nCanal) Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
-            If ret <> 0 Then
+            nPorta = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
+            If nPorta <> 0 Then
                 ' Error 1116 is shown as the port already being held by another resource. Every
                 ' other non-zero code goes to the generic log line.
-                retorno = vlib.PickUp(ret, 100)
+                retorno = vlib.PickUp(nPorta, 100)
 
                 If retorno <> 0 Then
                     If (retorno = 1116) Then
-                        MostraStatus(ret, "Esta porta já está sendo usada por outro recurso")
+                        MostraStatus(nPorta, "Esta porta já está sendo usada por outro recurso")
                     Else
-                        MostraStatus(ret, retorno, "Erro ao atender")
+                        MostraStatus(nPorta, retorno, "Erro ao atender")
                     End If
                 Else
-                    MostraStatus(ret, "Atendeu a porta com sucesso")
+                    MostraStatus(nPorta, "Atendeu a porta com sucesso")
                 End If
             Else
-                If (MsgBox("Porta inválida", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                If (MsgBox("Porta inválida", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                     txtCanal.Focus()
                 Else
 
                 End If
             End If
         Else
-            If (MsgBox("Insira o canal que deseja atender", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+            If (MsgBox("Insira o canal que deseja atender", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                 txtCanal.Focus()
             Else
 
@@ -210,35 +208,35 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnDesligar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDesligar.Click
-        Dim ret As Short
+        Dim nPorta As Short
         Dim retorno As Short
         Dim nCanal As Short
         If Short.TryParse(txtCanal.Text, nCanal) Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
-            If ret <> 0 Then
+            nPorta = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
+            If nPorta <> 0 Then
                 ' Both branches make the same HangUp call and differ only in the log text. Under
                 ' ISDN the release is reported as pending, and its end shows up later as state
                 ' 4138 in OnE1StateChange.
                 If (bProtocoloR2) Then
-                    retorno = vlib.HangUp(ret)
+                    retorno = vlib.HangUp(nPorta)
                     If retorno <> 0 Then
-                        MostraStatus(ret, retorno, "Erro ao desligar")
+                        MostraStatus(nPorta, retorno, "Erro ao desligar")
                     Else
-                        MostraStatus(ret, "Desligou a porta com sucesso")
+                        MostraStatus(nPorta, "Desligou a porta com sucesso")
                     End If
                 Else
-                    retorno = vlib.HangUp(ret)
+                    retorno = vlib.HangUp(nPorta)
                     If retorno <> 0 Then
-                        MostraStatus(ret, retorno, "Erro ao desligar")
+                        MostraStatus(nPorta, retorno, "Erro ao desligar")
                     Else
-                        MostraStatus(ret, "Desligando a porta.. aguarde")
+                        MostraStatus(nPorta, "Desligando a porta.. aguarde")
                     End If
                 End If
 
 
 
             Else
-                If (MsgBox("Insira o canal que deseja desligar", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                If (MsgBox("Insira o canal que deseja desligar", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                     txtCanal.Focus()
                 Else
 
@@ -250,13 +248,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnDiscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDiscar.Click
-        Dim ret As Short
+        Dim nPorta As Short
         Dim retorno As Short
         Dim nCanal As Short
         If Short.TryParse(txtCanal.Text, nCanal) Then
             If txtNumero.Text <> "" Then
-                ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
-                If ret <> 0 Then
+                nPorta = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
+                If nPorta <> 0 Then
                     ' Under ISDN only, text, PortID and NameID are set before Dial so they travel
                     ' with the call. A failure here is logged but does not stop the dial.
                     If Not bProtocoloR2 Then
@@ -264,24 +262,24 @@ Partial Public Class Form1
                             ' SetText takes the board number, not the absolute port.
                             retorno = vlib.SetText(CShort(nPlacaCorrente), txtMensagem.Text)
                             If (retorno <> 0) Then
-                                MostraStatus(ret, retorno, "Erro ao enviar mensagem de texto - ")
+                                MostraStatus(nPorta, retorno, "Erro ao enviar mensagem de texto - ")
                             Else
-                                MostraStatus(ret, "Enviou mensagem com sucesso")
+                                MostraStatus(nPorta, "Enviou mensagem com sucesso")
                             End If
 
                         End If
 
                         If txtIdentificacao.Text.Trim <> "" Then
-                            retorno = vlib.SetPortID(ret, txtIdentificacao.Text)
+                            retorno = vlib.SetPortID(nPorta, txtIdentificacao.Text)
                             If retorno <> 0 Then
-                                MostraStatus(ret, retorno, "Erro ao setar o PortID ")
+                                MostraStatus(nPorta, retorno, "Erro ao setar o PortID ")
                             End If
                         End If
 
                         If txtNome.Text.Trim <> "" Then
-                            retorno = vlib.SetNameID(ret, txtNome.Text)
+                            retorno = vlib.SetNameID(nPorta, txtNome.Text)
                             If retorno <> 0 Then
-                                MostraStatus(ret, retorno, "Erro ao setar o NameID ")
+                                MostraStatus(nPorta, retorno, "Erro ao setar o NameID ")
                             End If
                         End If
 
@@ -289,42 +287,42 @@ Partial Public Class Form1
 
 
                     If (Not bProtocoloR2) Then
-                        retorno = vlib.Dial(ret, txtNumero.Text, 100, 1)
+                        retorno = vlib.Dial(nPorta, txtNumero.Text, 100, 1)
                         If retorno <> 0 Then
                             ' On 1117 the port is picked up and the dial is retried once; each
                             ' step is logged with its own code.
                             If (retorno = 1117) Then
 
-                                retorno = vlib.PickUp(ret, 100)
-                                MostraStatus(ret, retorno, "Atendeu ")
+                                retorno = vlib.PickUp(nPorta, 100)
+                                MostraStatus(nPorta, retorno, "Atendeu ")
 
-                                retorno = vlib.Dial(ret, txtNumero.Text, 100, 1)
-                                MostraStatus(ret, retorno, "Discou  ")
+                                retorno = vlib.Dial(nPorta, txtNumero.Text, 100, 1)
+                                MostraStatus(nPorta, retorno, "Discou  ")
                             Else
-                                MostraStatus(ret, retorno, "Erro ao discar")
+                                MostraStatus(nPorta, retorno, "Erro ao discar")
                             End If
                         Else
-                            MostraStatus(ret, "Discou com sucesso")
+                            MostraStatus(nPorta, "Discou com sucesso")
                         End If
                     Else
-                        retorno = vlib.Dial(ret, txtNumero.Text, 100, 1)
+                        retorno = vlib.Dial(nPorta, txtNumero.Text, 100, 1)
                         If retorno <> 0 Then
-                            MostraStatus(ret, retorno, "Erro ao discar")
+                            MostraStatus(nPorta, retorno, "Erro ao discar")
                         Else
-                            MostraStatus(ret, "Discou com sucesso")
+                            MostraStatus(nPorta, "Discou com sucesso")
                         End If
                     End If
 
 
                 Else
-                    If (MsgBox("Insira o canal pelo qual deseja discar", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                    If (MsgBox("Insira o canal pelo qual deseja discar", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                         txtCanal.Focus()
                     Else
 
                     End If
                 End If
             Else
-                If (MsgBox("Insira o número a ser discado", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                If (MsgBox("Insira o número a ser discado", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                     txtNumero.Focus()
                 Else
 
@@ -361,68 +359,67 @@ Partial Public Class Form1
 #Region "Reprodução"
 
     Private Sub btnReproduzir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReproduzir.Click
-        Dim ret As Short
+        Dim nPorta As Short
         Dim retorno As Short
         Dim nCanal As Short
-        Dim nPorta As Integer
         If Short.TryParse(txtCanal.Text, nCanal) Then
             If txtCaminhoReproducao.Text <> "" Then
                 If cbFormatoDeAudio.Text <> "" Then
-                    ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
-                    If ret <> 0 Then
-                        ' Same index-to-code map as for recording. Playback is started even if
+                    nPorta = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
+                    If nPorta <> 0 Then
+                        ' Same format order as for recording. Playback is started even if
                         ' setting the format failed.
                         Select Case cbFormatoDeAudio.SelectedIndex
                             Case 0
-                                retorno = vlib.SetPlayFormat(ret, 0)
+                                retorno = vlib.SetPlayFormat(nPorta, pvFileFormat.ffWaveULaw)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de reprodução WaveULaw")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de reprodução WaveULaw")
                                 End If
                             Case 1
-                                retorno = vlib.SetPlayFormat(ret, 2)
+                                retorno = vlib.SetPlayFormat(nPorta, pvFileFormat.ffWavePCM)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de reprodução WavePCM")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de reprodução WavePCM")
                                 End If
                             Case 2
-                                retorno = vlib.SetPlayFormat(ret, 3)
+                                retorno = vlib.SetPlayFormat(nPorta, pvFileFormat.ffGsm610)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de reprodução GSM")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de reprodução GSM")
                                 End If
                             Case 3
-                                retorno = vlib.SetPlayFormat(ret, 4)
+                                retorno = vlib.SetPlayFormat(nPorta, pvFileFormat.ffWaveALaw)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de reprodução WaveALaw")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de reprodução WaveALaw")
                                 End If
                             Case 4
-                                retorno = vlib.SetPlayFormat(ret, 5)
+                                retorno = vlib.SetPlayFormat(nPorta, pvFileFormat.ffWave49)
                                 If retorno <> 0 Then
-                                    MostraStatus(ret, retorno, "Erro ao setar formato de reprodução Wave49")
+                                    MostraStatus(nPorta, retorno, "Erro ao setar formato de reprodução Wave49")
                                 End If
                         End Select
 
-                        retorno = vlib.PlayFile(ret, txtCaminhoReproducao.Text, "", 0)
+                        retorno = vlib.PlayFile(nPorta, txtCaminhoReproducao.Text, "", 0)
                         If retorno <> 0 Then
-                            MostraStatus(ret, retorno, "Erro ao reproduzir arquivo")
+                            MostraStatus(nPorta, retorno, "Erro ao reproduzir arquivo")
                         Else
-                            MostraStatus(ret, "Iniciou reprodução com sucesso")
+                            MostraStatus(nPorta, "Iniciou reprodução com sucesso")
                         End If
                     End If
                 Else
-                    If (MsgBox("Insira o formato do arquivo", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                    If (MsgBox("Insira o formato do arquivo", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                         cbFormatoDeAudio.Focus()
                     Else
 
                     End If
                 End If
             Else
-                If (MsgBox("Insira o caminho da mensagem", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+                If (MsgBox("Insira o caminho da mensagem", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                     txtCaminhoReproducao.Focus()
                 Else
 
                 End If
             End If
         Else
-            If (MsgBox("Insira o canal pelo qual deseja reproduzir a mensagem", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+            If (MsgBox("Insira o canal pelo qual deseja reproduzir a mensagem", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                 txtCanal.Focus()
             Else
 
@@ -431,24 +428,24 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnPararReproducao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPararReproducao.Click
-        Dim ret As Short
+        Dim nPorta As Short
         Dim retorno As Short
         Dim nCanal As Short
         If Short.TryParse(txtCanal.Text, nCanal) Then
-            ret = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
-            If ret <> 0 Then
+            nPorta = vlib.GetSpanAbsolute(CShort(nPlacaCorrente), CShort(nSpanCorrente), nCanal)
+            If nPorta <> 0 Then
                 ' Stop is sent only while IsPlaying is true; otherwise the click does nothing.
-                If vlib.IsPlaying(ret) Then
-                    retorno = vlib.StopPlayFile(ret)
+                If vlib.IsPlaying(nPorta) Then
+                    retorno = vlib.StopPlayFile(nPorta)
                     If retorno <> 0 Then
-                        MostraStatus(ret, retorno, "Erro ao parar reprodução")
+                        MostraStatus(nPorta, retorno, "Erro ao parar reprodução")
                     Else
-                        MostraStatus(ret, "Parou a reprodução com sucesso")
+                        MostraStatus(nPorta, "Parou a reprodução com sucesso")
                     End If
                 End If
             End If
         Else
-            If (MsgBox("Insira o canal que deseja parar de reproduzir", vbExclamation, "Atenção, preencha corretamente os campos")) = 1 Then
+            If (MsgBox("Insira o canal que deseja parar de reproduzir", vbExclamation, "Atenção, preencha corretamente os campos")) = MsgBoxResult.Ok Then
                 txtCanal.Focus()
             Else
 
@@ -536,15 +533,15 @@ Partial Public Class Form1
     End Sub
 
     Private Sub vlib_OnPlayStop(ByVal sender As Object, ByVal e As _DvoicerlibEvents_OnPlayStopEvent) Handles vlib.OnPlayStop
-        Dim teste As Integer
+        Dim nPortaTela As Integer
         Dim nCanal As Short
         ' The absolute port is rebuilt from the channel box as channel + 30 × (span − 1), so span
         ' 2, channel 5 gives 35. Only a stop event for the port on screen is logged, and stop
         ' events from other ports, or with no channel in the box, are dropped.
         If Short.TryParse(txtCanal.Text, nCanal) Then
-            teste = vlib.GetAbsolutePortNumber(CShort(nPlacaCorrente), CShort(nCanal + (30 * (nSpanCorrente - 1))))
+            nPortaTela = vlib.GetAbsolutePortNumber(CShort(nPlacaCorrente), CShort(nCanal + (30 * (nSpanCorrente - 1))))
         End If
-        If e.port = teste Then
+        If e.port = nPortaTela Then
             MostraStatus(e.port, "(OnPlayStop) - Finalizou a reprodução do arquivo")
         End If
     End Sub
@@ -571,7 +568,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TrmLabel_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TmrLabel.Tick
+    Private Sub TmrLabel_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TmrLabel.Tick
         ' Alarm status is requested for every board, 1 to nQtdePlacas. The timer turns itself off,
         ' so each enabling gives one pass.
         For i As Short = 1 To nQtdePlacas
@@ -595,8 +592,8 @@ Partial Public Class Form1
 #Region "Monitoração de sinalização R2"
 
     Private Sub btnMonitorarSinalizacaoR2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMonitorarSinalizacaoR2.Click
-        ' MsgBox returns 6 for Yes. Only then is Project1.exe started from the application folder.
-        If (MsgBox("A porta 623 UDP está liberada em seu firewall?", vbYesNo, "Liberação da porta UDP 623") = 6) Then
+        ' Only on Yes is Project1.exe started from the application folder.
+        If (MsgBox("A porta 623 UDP está liberada em seu firewall?", vbYesNo, "Liberação da porta UDP 623") = MsgBoxResult.Yes) Then
             Process.Start(AppDomain.CurrentDomain.BaseDirectory & "Project1.exe")
         Else
             MsgBox("Por favor, libere a porta 623 UDP em seu firewall")
@@ -637,13 +634,13 @@ Partial Public Class Form1
         pBuffer = Runtime.InteropServices.Marshal.AllocHGlobal(100) 'aloca espaço no buffer
         iRet = vlib.GetText(e.port, pBuffer)
 
-        Dim Teste As String = Runtime.InteropServices.Marshal.PtrToStringAnsi(pBuffer)
+        Dim sTexto As String = Runtime.InteropServices.Marshal.PtrToStringAnsi(pBuffer)
 
         If iRet <> 0 Then
             MostraStatus(e.port, iRet, "(OnText) - Erro ao obter o texto ")
         Else
             MostraStatus(e.port, "*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*")
-            MostraStatus(e.port, Teste)
+            MostraStatus(e.port, sTexto)
             MostraStatus(e.port, "*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*")
         End If
         Runtime.InteropServices.Marshal.FreeHGlobal(pBuffer)

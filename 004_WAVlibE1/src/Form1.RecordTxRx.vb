@@ -24,11 +24,6 @@ End Structure
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'guarda a placa corrente que é manipulada pela aplicação durante a execução
-
-    'guarda o span corrente que é manipulado pela aplicação durante a execução
-
-
 #Region "WavExamples"
 
     ''' <summary>
@@ -39,7 +34,6 @@ Partial Public Class Form1
     Private Sub chkGravaTxRx_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkGravaTxRx.CheckedChanged
         Dim nCanalAbsoluto As Short
         Dim nRet As Short = 0
-        Dim strFormato As String = ""
         Dim nCanal As Short
 
         If Short.TryParse(txtCanal.Text, nCanal) Then
@@ -50,45 +44,34 @@ Partial Public Class Form1
                 ' logging anything.
                 If nCanalAbsoluto <> 0 Then
                     If chkGravaTxRx.Checked = True Then
-                        ' The list position picks the library format code: 0 to 0, 1 to 2, 2 to 3,
-                        ' 3 to 4 and 4 to 5, so code 1 is never sent. The combo items must stay in
-                        ' this order. Any other index, including -1 when text was typed but
-                        ' nothing selected, sets no format.
+                        ' The combo items follow the order of pvFileFormat and must stay in this
+                        ' order. Any other index, including -1 when text was typed but nothing
+                        ' selected, sets no format.
                         Select Case cbFormatoDeAudio.SelectedIndex
                             Case 0 'WaveULaw
-                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, 0)
+                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, pvFileFormat.ffWaveULaw)
                                 If nRet <> 0 Then
                                     MostraStatus(nCanalAbsoluto, nRet, "Erro ao setar formato de gravação WaveULaw")
-                                Else
-                                    strFormato = "WaveULaw"
                                 End If
                             Case 1 'WavePCM
-                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, 2)
+                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, pvFileFormat.ffWavePCM)
                                 If nRet <> 0 Then
                                     MostraStatus(nCanalAbsoluto, nRet, "Erro ao setar formato de gravação WavePCM")
-                                Else
-                                    strFormato = "WavePCM"
                                 End If
                             Case 2 'GSM
-                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, 3)
+                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, pvFileFormat.ffGsm610)
                                 If nRet <> 0 Then
                                     MostraStatus(nCanalAbsoluto, nRet, "Erro ao setar formato de gravação GSM")
-                                Else
-                                    strFormato = "GSM"
                                 End If
                             Case 3 'WaveALaw
-                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, 4)
+                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, pvFileFormat.ffWaveALaw)
                                 If nRet <> 0 Then
                                     MostraStatus(nCanalAbsoluto, nRet, "Erro ao setar formato de gravação WaveALaw")
-                                Else
-                                    strFormato = "WaveALaw"
                                 End If
                             Case 4 'Wave49
-                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, 5)
+                                nRet = vlib.SetRecordFormat(nCanalAbsoluto, pvFileFormat.ffWave49)
                                 If nRet <> 0 Then
                                     MostraStatus(nCanalAbsoluto, nRet, "Erro ao setar formato de gravação Wave49")
-                                Else
-                                    strFormato = "Wave49"
                                 End If
                             Case Else
                         End Select

@@ -3,44 +3,44 @@ Partial Public Class Form1
 
     Public Sub InicializaContadoresAlarmes()
 
-        Dim x, y As Int16
+        Dim nPlaca, nSpan As Int16
         Dim qtsPlacas As Int16 = vlib.GetCardsCount()
         Dim qtsSpans As Int16
 
         ' Cards are numbered from 1. With no cards the loop does not run.
-        For x = 1 To qtsPlacas
+        For nPlaca = 1 To qtsPlacas
             ' Port count divided by 30 with integer division gives the span count, e.g. 120 ports
             ' gives 4 spans and 60 gives 2. A card with fewer than 30 ports gives 0, and its inner
             ' loop is skipped.
-            qtsSpans = vlib.GetCardPortsCount(x) \ 30
-            For y = 1 To qtsSpans
-                rcStructAlarm(x, y).ALARM_RAIS_state = &H1      'não esta em alarme
-                rcStructAlarm(x, y).ALARM_AISS_state = &H1      'não esta em alarme
-                rcStructAlarm(x, y).ALARM_AIS16S_state = &H1    'não esta em alarme
-                rcStructAlarm(x, y).ALARM_LOSS_state = &H1      'não esta em alarme
-                rcStructAlarm(x, y).ALARM_CRC4_state = &H1      'não esta em alarme
-                rcStructAlarm(x, y).ALARM_MFSYNC_state = &H1    'não esta em alarme
-                rcStructAlarm(x, y).ALARM_SYNC_state = &H1      'não esta em alarme
+            qtsSpans = vlib.GetCardPortsCount(nPlaca) \ 30
+            For nSpan = 1 To qtsSpans
+                rcStructAlarm(nPlaca, nSpan).ALARM_RAIS_state = &H1      'não esta em alarme
+                rcStructAlarm(nPlaca, nSpan).ALARM_AISS_state = &H1      'não esta em alarme
+                rcStructAlarm(nPlaca, nSpan).ALARM_AIS16S_state = &H1    'não esta em alarme
+                rcStructAlarm(nPlaca, nSpan).ALARM_LOSS_state = &H1      'não esta em alarme
+                rcStructAlarm(nPlaca, nSpan).ALARM_CRC4_state = &H1      'não esta em alarme
+                rcStructAlarm(nPlaca, nSpan).ALARM_MFSYNC_state = &H1    'não esta em alarme
+                rcStructAlarm(nPlaca, nSpan).ALARM_SYNC_state = &H1      'não esta em alarme
                 ' Slip state uses 0 as its idle value, while the other states above use 1.
-                rcStructAlarm(x, y).ALARM_RSLIP_state = &H0     'não esta em alarme
+                rcStructAlarm(nPlaca, nSpan).ALARM_RSLIP_state = &H0     'não esta em alarme
 
-                rcStructAlarm(x, y).ALARM_RAIS_state_cnt = 0    'zera contador
-                rcStructAlarm(x, y).ALARM_AISS_state_cnt = 0    'zera contador
-                rcStructAlarm(x, y).ALARM_AIS16S_state_cnt = 0  'zera contador
-                rcStructAlarm(x, y).ALARM_LOSS_state_cnt = 0    'zera contador
-                rcStructAlarm(x, y).ALARM_CRC4_state_cnt = 0    'zera contador
-                rcStructAlarm(x, y).ALARM_MFSYNC_state_cnt = 0  'zera contador
-                rcStructAlarm(x, y).ALARM_SYNC_state_cnt = 0    'zera contador
-                rcStructAlarm(x, y).ALARM_RSLIP_state_cnt = 0  'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_RAIS_state_cnt = 0    'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_AISS_state_cnt = 0    'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_AIS16S_state_cnt = 0  'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_LOSS_state_cnt = 0    'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_CRC4_state_cnt = 0    'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_MFSYNC_state_cnt = 0  'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_SYNC_state_cnt = 0    'zera contador
+                rcStructAlarm(nPlaca, nSpan).ALARM_RSLIP_state_cnt = 0  'zera contador
 
                 ' Under R2 the link-down state is set to 0 and its counter is left as it was. Only
                 ' the other protocols reset that counter.
                 If bProtocoloR2 = True Then
-                    rcStructAlarm(x, y).ALARM_LINKDOWN_state = &H0
+                    rcStructAlarm(nPlaca, nSpan).ALARM_LINKDOWN_state = &H0
                 Else
                     If bProtocoloR2 = False Then
-                        rcStructAlarm(x, y).ALARM_LINKDOWN_state = &H1  'não esta em alarme
-                        rcStructAlarm(x, y).ALARM_LINKDOWN_state_cnt = 0
+                        rcStructAlarm(nPlaca, nSpan).ALARM_LINKDOWN_state = &H1  'não esta em alarme
+                        rcStructAlarm(nPlaca, nSpan).ALARM_LINKDOWN_state_cnt = 0
                     End If
                 End If
             Next
@@ -49,22 +49,18 @@ Partial Public Class Form1
     End Sub
     Public Sub AtualizaSpans()
 
-        Dim Lenn As Integer
         ' A card must be selected, or SelectedItem is Nothing and ToString throws.
-        Dim strv1 As String = cbPlaca.SelectedItem.ToString
-        Dim strv2 As String
-        Lenn = 0
-        strv2 = ""
+        Dim sPlaca As String = cbPlaca.SelectedItem.ToString
+        Dim sModelo As String
 
         ' Clearing first keeps repeated calls from adding duplicate entries. Span 1 is always
         ' present.
         cbSpan.Items.Clear()
         cbSpan.Items.Add("1")
 
-        Lenn = strv1.Length
         ' Drops the first three characters and keeps the rest as the model name. The item text
         ' must be at least 3 characters long, or Substring throws.
-        strv2 = strv1.Substring(3, Lenn - 3)
+        sModelo = sPlaca.Substring(3, sPlaca.Length - 3)
 
         ' Sync lines 3 and 4 are shown only for the four-span model.
         rbSincLinha3.Visible = False
@@ -73,9 +69,9 @@ Partial Public Class Form1
         rbSincLinha4.Enabled = False
 
         ' Exact, case-sensitive match. Any other model keeps only span 1.
-        If (strv2 = "VB6060PCI") OrElse (strv2 = "VB6060PCIe") Then
+        If (sModelo = "VB6060PCI") OrElse (sModelo = "VB6060PCIe") Then
             cbSpan.Items.Add("2")
-        ElseIf (strv2 = "VB1200PCIe") Then
+        ElseIf (sModelo = "VB1200PCIe") Then
             cbSpan.Items.Add("2")
             cbSpan.Items.Add("3")
             cbSpan.Items.Add("4")
@@ -97,22 +93,18 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub AtualizaSpansTelaConfig()
 
-        Dim Lenn As Integer
-        Dim strv1 As String = cbPlaca2.SelectedItem.ToString
-        Dim strv2 As String
-        Lenn = 0
-        strv2 = ""
+        Dim sPlaca As String = cbPlaca2.SelectedItem.ToString
+        Dim sModelo As String
 
         cbSpan2.Items.Clear()
         cbSpan2.Items.Add("1")
 
-        Lenn = strv1.Length
         ' The same rule as the main screen: the text must be at least 3 characters long.
-        strv2 = strv1.Substring(3, Lenn - 3)
+        sModelo = sPlaca.Substring(3, sPlaca.Length - 3)
 
-        If (strv2 = "VB6060PCI") OrElse (strv2 = "VB6060PCIe") Then
+        If (sModelo = "VB6060PCI") OrElse (sModelo = "VB6060PCIe") Then
             cbSpan2.Items.Add("2")
-        ElseIf (strv2 = "VB1200PCIe") Then
+        ElseIf (sModelo = "VB1200PCIe") Then
             cbSpan2.Items.Add("2")
             cbSpan2.Items.Add("3")
             cbSpan2.Items.Add("4")

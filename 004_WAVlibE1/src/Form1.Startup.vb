@@ -4,7 +4,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public Sub AtualizaAlarme()
-        Dim ret As Integer = 0
+        Dim nAlarmes As Integer = 0
 
         ' When the driver is not enabled, nothing is touched, so the indicators keep whatever they
         ' last showed.
@@ -73,20 +73,20 @@ Partial Public Class Form1
             ' The overall alarm lamp is the sum of the summed states, so it turns red if any one
             ' is set. For example, SYNC=1 and RAIS=1 give 2, which is red. LOSS and RSLIP are left
             ' out of this sum and only drive their own indicators.
-            ret += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_SYNC_state
-            ret += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_MFSYNC_state
-            ret += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_CRC4_state
-            ret += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AIS16S_state
-            ret += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AISS_state
-            ret += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_RAIS_state
+            nAlarmes += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_SYNC_state
+            nAlarmes += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_MFSYNC_state
+            nAlarmes += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_CRC4_state
+            nAlarmes += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AIS16S_state
+            nAlarmes += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AISS_state
+            nAlarmes += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_RAIS_state
 
             ' LINKDOWN counts only under ISDN PRI, matching the label that is hidden in R2 mode.
             If bProtocoloR2 = False Then
-                ret += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_LINKDOWN_state
+                nAlarmes += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_LINKDOWN_state
             End If
 
 
-            If ret <> 0 Then
+            If nAlarmes <> 0 Then
                 spAlarme.FillColor = Color.Red
             Else
                 spAlarme.FillColor = Color.GreenYellow
@@ -154,7 +154,7 @@ Partial Public Class Form1
 
         If bProtocoloR2 = True Then
             ' Full debug logging is switched on only for R2.
-            vlib.EnableDebug(VoicerlibLib.EventFlags.LOG_ALL)
+            vlib.EnableDebug(voicerlibLib.EventFlags.LOG_ALL)
         End If
 
         nQtdePlacas = vlib.GetCardsCount()
@@ -220,12 +220,12 @@ Partial Public Class Form1
 
             For nSpan = 1 To nQtdePortas
                 If vlib.GetPortInterface(nSpan) = 1 Then
-                    vlib.ConfigE1Thread(nSpan, MAXCARD, 1)
+                    vlib.ConfigE1Thread(nSpan, 10, 1)
                     ' Same number the identification box is filled with further down.
                     vlib.SetPortID(nSpan, "1155550100")
-                    vlib.ConfigE1Thread(nSpan, VoicerlibLib.ConfigE1Thread_Options.E1THRD_OPT_RINGBACK_BR, 4)
-                    vlib.ConfigE1Thread(nSpan, VoicerlibLib.ConfigE1Thread_Options.E1THRD_OPT_CONGESTION_TIMEOUT, 1)
-                    vlib.ConfigE1Thread(nSpan, VoicerlibLib.ConfigE1Thread_Options.E1THRD_OPT_BUSY_TIMEOUT, 2)
+                    vlib.ConfigE1Thread(nSpan, voicerlibLib.ConfigE1Thread_Options.E1THRD_OPT_RINGBACK_BR, 4)
+                    vlib.ConfigE1Thread(nSpan, voicerlibLib.ConfigE1Thread_Options.E1THRD_OPT_CONGESTION_TIMEOUT, 1)
+                    vlib.ConfigE1Thread(nSpan, voicerlibLib.ConfigE1Thread_Options.E1THRD_OPT_BUSY_TIMEOUT, 2)
 
                 End If
             Next
@@ -268,7 +268,7 @@ Partial Public Class Form1
                 For nSpan = 1 To (vlib.GetCardPortsCount(nPlaca) / 30)
                     ' The switch type is set first. Options 1-7 follow before CreateISDNThread, so
                     ' the thread starts with them already applied.
-                    vlib.ConfigISDNThread(nPlaca, nSpan, 0, VoicerlibLib.TipoISDNThread.ISDN_SWITCH_TYPE_CPE)
+                    vlib.ConfigISDNThread(nPlaca, nSpan, 0, voicerlibLib.TipoISDNThread.ISDN_SWITCH_TYPE_CPE)
                     MostraStatus(nPlaca, "Span " + nSpan.ToString + " configurado como CPE")
 
                     vlib.ConfigISDNThread(nPlaca, nSpan, 1, 5)

@@ -4,18 +4,18 @@ Partial Public Class Form1
 
 #Region "Defines"
     ''' <summary>
-    ''' VB array bounds are upper indices, so rcStructAlarm(MAXCARD, MAXSPAM) holds 11 by 5 entries
+    ''' VB array bounds are upper indices, so rcStructAlarm(MAXCARD, MAXSPAN) holds 11 by 5 entries
     ''' (indices 0 to 10 and 0 to 4), and sInfo(MAXCARD) holds 11.
     ''' </summary>
     Public Const MAXCARD As Integer = 10
-    Public Const MAXSPAM As Integer = 4
+    Public Const MAXSPAN As Integer = 4
 
     Public Const VELRANEX As Integer = 0
     Public Const CAS As Integer = 1
 #End Region
 
     'Declaracao da estrutura de monitoracao de alarmes
-    Public rcStructAlarm(MAXCARD, MAXSPAM) As stAlarmes
+    Public rcStructAlarm(MAXCARD, MAXSPAN) As stAlarmes
 
     'Declaracao do vetor de infornmacao da placa (Fabricante, fimwareware, hardware,licensa)
     Public sInfo(MAXCARD) As String
@@ -24,7 +24,9 @@ Partial Public Class Form1
     Public nQtdePlacas As Integer
     Public nQtdePortas As Integer
 
+    'guarda a placa corrente que é manipulada pela aplicação durante a execução
     Public nPlacaCorrente As Integer
+    'guarda o span corrente que é manipulado pela aplicação durante a execução
     Public nSpanCorrente As Integer
 
     Public bProtocoloR2 As Boolean = True

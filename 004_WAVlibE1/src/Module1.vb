@@ -109,7 +109,6 @@ Module Module1
     ''' </summary>
     Public Sub MostraSinalizacao(ByRef nPorta As Short, ByVal sMess As String)
         Dim strStatus As String = ""
-        Dim nHora As String = ""
         If nPorta > 0 Then
             strStatus = "<" + TimeOfDay + "> - " + "(Porta " + nPorta.ToString + ") - " + sMess
         Else
