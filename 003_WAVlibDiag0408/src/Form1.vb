@@ -392,15 +392,15 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Iterates cards, not ports, despite the loop variable name. The version is printed in
-    ''' hexadecimal with an H suffix, for example 258 becomes "102H".
+    ''' The version of each card is printed in hexadecimal with an H suffix, for example 258
+    ''' becomes "102H".
     ''' </summary>
     Private Sub btnMostraVersao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMostraVersao.Click
-        Dim nPorta As Integer
+        Dim nPlaca As Integer
         If vlib.DriverEnabled Then
 
-            For nPorta = 1 To vlib.GetCardsCount
-                MostraStatus(nPorta, "Placa " & nPorta.ToString & " Versão Firmware: " & Hex(vlib.GetVersion(nPorta)) & "H")
+            For nPlaca = 1 To vlib.GetCardsCount
+                MostraStatus(nPlaca, "Placa " & nPlaca.ToString & " Versão Firmware: " & Hex(vlib.GetVersion(nPlaca)) & "H")
             Next
 
         Else
@@ -890,9 +890,9 @@ Partial Public Class Form1
 
 #End Region
 
-#Region "OnDetPulso_CheckedChanged"
+#Region "rbONDetPulso_CheckedChanged"
 
-    Private Sub OnDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbONDetPulso.CheckedChanged
+    Private Sub rbONDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbONDetPulso.CheckedChanged
 
         Dim nRet, nPorta As Short
 
@@ -916,7 +916,7 @@ Partial Public Class Form1
 
 #End Region
 
-#Region "OffDetPulso_CheckedChanged"
+#Region "rbOFFDetPulso_CheckedChanged"
 
     Private Sub rbOFFDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbOFFDetPulso.CheckedChanged
 
