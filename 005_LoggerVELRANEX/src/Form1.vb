@@ -1,7 +1,4 @@
 Public Class Form1
-    ''' <summary>
-    ''' R2 (0) is passed in place of a port number for messages that concern all boards.
-    ''' </summary>
     Public Const R2 = 0
     Public Const MFC = 1
     ''' <summary>
@@ -45,7 +42,7 @@ Public Class Form1
                 If vlib.IsRecording(index) Then
                     nRet = vlib.StopRecordFile(index)
                     If (nRet <> 0) Then
-                        MostraStatus(R2,"(ParaTudo) - Erro ao finalizar a Gravacao" & index)
+                        MostraStatus(0,"(ParaTudo) - Erro ao finalizar a Gravacao" & index)
                     End If
                 End If
             Next
@@ -79,13 +76,13 @@ Public Class Form1
         ' string has been copied.
         nBuffer = System.Runtime.InteropServices.Marshal.AllocHGlobal(300)
 
-        nRet = vlib.GetLibVersion(nBuffer, 0)
+        nRet = vlib.GetLibVersion(nBuffer, pvTipoVersao.LIB_DLL)
         stVersaoBib = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(nBuffer)
-        MostraStatus(R2,"(OnFormLoad) - Versao Lib DLL:" & stVersaoBib)
+        MostraStatus(0,"(OnFormLoad) - Versao Lib DLL:" & stVersaoBib)
 
-        nRet = vlib.GetLibVersion(nBuffer, 1)
+        nRet = vlib.GetLibVersion(nBuffer, pvTipoVersao.LIB_COM)
         stVersaoBib = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(nBuffer)
-        MostraStatus(R2,"(OnFormLoad) - Versao Lib OCX:" & stVersaoBib)
+        MostraStatus(0,"(OnFormLoad) - Versao Lib OCX:" & stVersaoBib)
 
         System.Runtime.InteropServices.Marshal.FreeHGlobal(nBuffer)
 
@@ -102,11 +99,11 @@ Public Class Form1
         End If
 
         nRet = vlib.StartVoicerLib()
-        MostraRetorno(R2,nRet, "Inicializacao da Voicerlib")
+        MostraRetorno(0,nRet, "Inicializacao da Voicerlib")
 
         ' Cards are configured only when StartVoicerLib returned 0. Card numbers start at 1.
         If nRet = 0 Then
-            vlib.EnableDebug(623)
+            vlib.EnableDebug(EventFlags.LOG_ALL)
             Dim nContCards As Int32
             nQtdePlacas = vlib.CardsCount
             ' Two ports are counted per channel, so 120 ports gives 60 channels. The Double from
@@ -115,8 +112,8 @@ Public Class Form1
             lblQtdePlacas.Text = nQtdePlacas
             lblQtdeCanais.Text = nQtdeCanais
             ' Setup the boards configurations
-            MostraStatus(R2,"Versao Driver= " & vlib.DriverVersion)
-            MostraStatus(R2,"Versao Firmware= " & vlib.FirmwareVersion)
+            MostraStatus(0,"Versao Driver= " & vlib.DriverVersion)
+            MostraStatus(0,"Versao Firmware= " & vlib.FirmwareVersion)
             For nContCards = 1 To vlib.GetCardsCount
                 'Set synchronization
                 vlib.SetCardSyncMode(nContCards, 1)
@@ -130,7 +127,7 @@ Public Class Form1
                 MostraStatus(nContCards,"CRC4 configurado com sucesso")
             Next
         Else
-            MostraStatus(R2,"Erro na inicializacao.nRet : " & nRet)
+            MostraStatus(0,"Erro na inicializacao.nRet : " & nRet)
         End If
     End Sub
 
@@ -139,9 +136,9 @@ Public Class Form1
 
         nRet = vlib.ShutdownVoicerLib()
         If nRet = 0 Then
-            MostraStatus(R2,"Placa finalizada com sucesso")
+            MostraStatus(0,"Placa finalizada com sucesso")
         Else
-            MostraStatus(R2,"Erro ao finalizar placa.nRet " & nRet)
+            MostraStatus(0,"Erro ao finalizar placa.nRet " & nRet)
         End If
     End Sub
 
@@ -155,7 +152,7 @@ Public Class Form1
         'inicializa variável de contagem
         nCanaisGravando = 0
 
-        For nCard = 1 To nQtdePlacas 'Comment: Threads exnd: 30(Canais) * 2(Portas R2 e MFC) = 60 Threads por placa
+        For nCard = 1 To nQtdePlacas 'Threads exnd: 30(Canais) * 2(Portas R2 e MFC) = 60 Threads por placa
             ' Each card takes 60 port numbers and the logger uses the first 30 of them; card 2
             ' gives ports 61 to 90. btnDesativaLogger_Click must use the same formula so the same
             ' ports are destroyed.
@@ -170,13 +167,13 @@ Public Class Form1
                     MostraStatus(nIndexCanal, "Erro ao criar controle de gravacao.nRet " & nRet)
                 Else
                     ' Set compression
-                    nRet = vlib.SetRecordFormat(nIndexCanal, 5)
+                    nRet = vlib.SetRecordFormat(nIndexCanal, pvFileFormat.ffWave49)
                     If nRet <> 0 Then
                         MostraStatus(nIndexCanal, "Erro ao setar formato de gravacao como Wave49.nRet " & nRet)
                     End If
 
                     ' Need to record the audio for MAPI human voice detection
-                    nRet = vlib.EnableInputBuffer(nIndexCanal, 1)
+                    nRet = vlib.EnableInputBuffer(nIndexCanal, pvEnablePort.epInputBufferEnabled)
                     If (nRet <> 0) Then
                         MostraStatus(nIndexCanal, "Erro ao habilitar amostras para a placa.nRet " & nRet)
                     End If
@@ -192,7 +189,7 @@ Public Class Form1
         Dim nInicio As Integer
         Dim nFim As Integer
 
-        For nCard = 1 To nQtdePlacas 'Comment: Threads = 30(Canais) * 2(Portas R2 e MFC) = 60 Threads por placa
+        For nCard = 1 To nQtdePlacas 'Threads = 30(Canais) * 2(Portas R2 e MFC) = 60 Threads por placa
             ' Must match the range in btnAtivaLogger_Click; card 1 gives ports 1 to 30.
             nInicio = 60 * (nCard - 1) + 1
             nFim = nInicio + 30 - 1
@@ -221,7 +218,7 @@ Public Class Form1
         System.IO.File.WriteAllText(AppDomain.CurrentDomain.BaseDirectory() & "Log_Entrantes.txt", memEntrantes.Text)
         System.IO.File.WriteAllText(AppDomain.CurrentDomain.BaseDirectory() & "Log_Saintes.txt", memSaintes.Text)
 
-        MostraStatus(R2,"Logs salvos com sucesso no diretorio " & AppDomain.CurrentDomain.BaseDirectory())
+        MostraStatus(0,"Logs salvos com sucesso no diretorio " & AppDomain.CurrentDomain.BaseDirectory())
     End Sub
 
     Private Sub btnLimpaLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLimpaLog.Click
@@ -239,66 +236,66 @@ Public Class Form1
         Select Case e.alarmCode
             Case 1
                 If e.alarmCode = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Escorregamento (problema de sincronismo) - " & e.alarmCode)
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Escorregamento (problema de sincronismo) - " & e.alarmCode)
                 End If
             Case 2
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto ON")
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto OFF")
                 End If
             Case 4
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme ON")
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme OFF")
                 End If
             Case 8
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 ON")
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 OFF")
                 End If
             Case 16
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal ON")
                     ' Loss of signal stops every recording on the card. Nothing restarts them on
                     ' OFF; a port records again on its next LineReady.
                     Call ParaTudo(e.card)
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal OFF")
                 End If
             Case 32
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Reservado ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Reservado ON")
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Reservado OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Reservado OFF")
                 End If
             Case 64
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro ON")
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro OFF")
                 End If
             Case 128
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro ON")
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro OFF")
                 End If
             Case 256
                 If e.alarmData = 1 Then
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->ISDN LINKDOWN ON")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->ISDN LINKDOWN ON")
                     ' Link down stops all recordings on the card, as loss of signal does.
                     Call ParaTudo(e.card)
                 Else
-                    MostraStatus(R2,"(OnE1Alarm) - Placa " & e.card & " ->ISDN LINKDOWN OFF")
+                    MostraStatus(0,"(OnE1Alarm) - Placa " & e.card & " ->ISDN LINKDOWN OFF")
                 End If
         End Select
     End Sub
 
     Private Sub vlib_OnErrorDetected(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnErrorDetectedEvent) Handles vlib.OnErrorDetected
-        MostraStatus(R2,"(OnErrorDetected) - Erro: " & e.errorCode)
+        MostraStatus(0,"(OnErrorDetected) - Erro: " & e.errorCode)
     End Sub
 
     Private Sub vlib_OnLoggerEvent(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnLoggerEventEvent) Handles vlib.OnLoggerEvent
@@ -349,9 +346,9 @@ Public Class Form1
 
                     If stTipo = "Entrante" Then
 
-                        MostraStatus1(e.port,stTipo & "(OnLoggerEvent) -(ID: " & stIDB & ", E1 Nº: " & E1Number & ")")
+                        MostraEntrantes(e.port,stTipo & "(OnLoggerEvent) -(ID: " & stIDB & ", E1 Nº: " & E1Number & ")")
                     Else
-                        MostraStatus2(e.port,stTipo & "(OnLoggerEvent) -(ID: " & stIDB & ", E1 Nº: " & E1Number & ")")
+                        MostraSaintes(e.port,stTipo & "(OnLoggerEvent) -(ID: " & stIDB & ", E1 Nº: " & E1Number & ")")
                     End If
 
 

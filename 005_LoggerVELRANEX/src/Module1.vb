@@ -22,7 +22,7 @@ Module Module1
         End If
     End Sub
 
-    Public Sub MostraStatus1(ByRef nPorta As Short, ByVal sMess As String)
+    Public Sub MostraEntrantes(ByRef nPorta As Short, ByVal sMess As String)
         Dim sLinha As String
         If (Form1.ckMostrarLog.Checked = True) Then
 
@@ -41,7 +41,7 @@ Module Module1
         End If
     End Sub
 
-    Public Sub MostraStatus2(ByRef nPorta As Short, ByVal sMess As String)
+    Public Sub MostraSaintes(ByRef nPorta As Short, ByVal sMess As String)
         Dim sLinha As String
         If (Form1.ckMostrarLog.Checked = True) Then
 
