@@ -24,7 +24,6 @@ Public Class Form1
     Private Sub btnIniciaVoicerLib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIniciaVoicerLib.Click
         Dim nRet As Integer
         Dim i As Integer
-        Dim nInt16 As Int16
 
         'Verifica Existencia do diretorio da VoicerLib: '
         If System.IO.Directory.Exists("\Arquivos de Programas") Then
@@ -37,14 +36,13 @@ Public Class Form1
 
         nRet = vlib.StartVoicerLib()
 
-        nInt16 = 0
-        MostraRetorno(nInt16, nRet, "Inicializacao da Voicerlib")
+        MostraRetorno(0, nRet, "Inicializacao da Voicerlib")
 
         ' The boards are configured only after a successful start. On failure, only the error is
         ' logged.
         If nRet = 0 Then
 
-            vlib.EnableDebug(623) 'Para R2- Bibliotecas pegando todos os eventos Logger
+            vlib.EnableDebug(EventFlags.LOG_ALL) 'Para R2- Bibliotecas pegando todos os eventos Logger
 
             nQtdePlacas = vlib.CardsCount
             ' "/" gives a Double, which is rounded when it is stored in the Integer. For example,
@@ -54,30 +52,21 @@ Public Class Form1
             lblQtdePlacas.Text = nQtdePlacas
             lblQtdeCanais.Text = nQtdeCanais
 
-            nInt16 = 0
-            MostraStatus(nInt16, "Versao Driver= " & vlib.DriverVersion)
-            nInt16 = 0
-            MostraStatus(nInt16, "Versao Firmware= " & vlib.FirmwareVersion)
+            MostraStatus(0, "Versao Driver= " & vlib.DriverVersion)
+            MostraStatus(0, "Versao Firmware= " & vlib.FirmwareVersion)
 
             For i = 1 To vlib.GetCardsCount
 
                 vlib.SetCardSyncMode(i, 1)
-                ' The counter goes through the Int16 that MostraStatus receives and is copied
-                ' back, so whatever that variable holds after the call becomes the loop counter.
-                nInt16 = i
-                MostraStatus(nInt16, "Sincronismo da placa configurado com sucesso")
-                i = nInt16
+                MostraStatus(i, "Sincronismo da placa configurado com sucesso")
 
 
                 vlib.SetAlarmMode(i, 2) 'Todos alarmes
-                nInt16 = i
-                MostraStatus(nInt16, "Alarme automatico configurado com sucesso")
-                i = nInt16
+                MostraStatus(i, "Alarme automatico configurado com sucesso")
             Next
 
         Else
-            nInt16 = 0
-            MostraStatus(nInt16, "Erro na Inicializacao.nRet : " & nRet)
+            MostraStatus(0, "Erro na Inicializacao.nRet : " & nRet)
         End If
 
     End Sub
@@ -90,11 +79,9 @@ Public Class Form1
         ' btnFinalizaVoicerLib_Click does not shut it down twice.
         If vlib.DriverEnabled = True Then
             Dim nRet As Integer
-            Dim nInt16 As Int16
             nRet = vlib.ShutdownVoicerLib
             If nRet <> 0 Then
-                nInt16 = 0
-                MostraStatus(nInt16, "(FormClosed) - Erro ao finalizar a VoicerLib." &
+                MostraStatus(0, "(FormClosed) - Erro ao finalizar a VoicerLib." &
                              "nRet " & nRet)
             End If
 
@@ -107,21 +94,18 @@ Public Class Form1
         Dim nRet As Integer
         Dim p As IntPtr
         Dim sVersao As String = " "
-        Dim nInt16 As Int16
 
         ' One 300-byte unmanaged buffer receives both version strings. It is read into managed
         ' strings before the single FreeHGlobal below.
         p = Marshal.AllocHGlobal(300)
 
-        nRet = vlib.GetLibVersion(p, 0)
+        nRet = vlib.GetLibVersion(p, pvTipoVersao.LIB_DLL)
         sVersao = Marshal.PtrToStringAnsi(p)
-        nInt16 = 0
-        MostraStatus(nInt16, "(OnFormLoad) - Versao Lib DLL:" & sVersao)
+        MostraStatus(0, "(OnFormLoad) - Versao Lib DLL:" & sVersao)
 
-        nRet = vlib.GetLibVersion(p, 1)
+        nRet = vlib.GetLibVersion(p, pvTipoVersao.LIB_COM)
         sVersao = Marshal.PtrToStringAnsi(p)
-        nInt16 = 0
-        MostraStatus(nInt16, "(OnFormLoad) - Versao Lib OCX:" & sVersao)
+        MostraStatus(0, "(OnFormLoad) - Versao Lib OCX:" & sVersao)
 
         Marshal.FreeHGlobal(p)
 
@@ -141,18 +125,14 @@ Public Class Form1
         Dim nRet As Integer
         nRet = vlib.ShutdownVoicerLib()
         If nRet = 0 Then
-            Dim nInt16 As Int16
-            nInt16 = 0
-            MostraStatus(nInt16, "Placa finalizada com sucesso")
+            MostraStatus(0, "Placa finalizada com sucesso")
         Else
-            Dim nInt16 As Int16
-            nInt16 = 0
-            MostraStatus(nInt16, "Erro ao finalizar placa.nRet " & nRet)
+            MostraStatus(0, "Erro ao finalizar placa.nRet " & nRet)
         End If
     End Sub
 
     Private Sub btnAtivaLogger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtivaLogger.Click
-        Dim i, nQtdeE1, nRet As Integer
+        Dim i, nIndexCanal, nRet As Integer
         ' The recording and total-call counters start again from zero each time the logger is
         ' activated.
         nCanaisGravando = 0
@@ -162,37 +142,28 @@ Public Class Form1
 
             ' Each board owns a block of 60 ports, and only the first 30 of the block get a logger
             ' control. Board 1 uses ports 1..30 and board 2 uses ports 61..90.
-            For nQtdeE1 = (60 * (i - 1)) + 1 To (60 * (i - 1)) + 1 + 29 'E1'
+            For nIndexCanal = (60 * (i - 1)) + 1 To (60 * (i - 1)) + 1 + 29 'E1'
 
-                nRet = vlib.CreateLoggerControl(nQtdeE1, 0) 'ASM: R2' (outro valor= MFC'
-                Dim nInt16 As Int16
-                nInt16 = nQtdeE1
-                MostraStatus(nInt16, "Criou thread logger")
-                nQtdeE1 = nInt16
+                nRet = vlib.CreateLoggerControl(nIndexCanal, 0) 'ASM: R2' (outro valor= MFC'
+                MostraStatus(nIndexCanal, "Criou thread logger")
                 If nRet <> 0 Then
-                    nInt16 = nQtdeE1
-                    MostraStatus(nInt16, "Erro ao criar controle de gravacao." &
+                    MostraStatus(nIndexCanal, "Erro ao criar controle de gravacao." &
                                  "nRet " & nRet)
-                    nQtdeE1 = nInt16
                 Else
                     ' The format and input buffer are set only when the control was created. Each
                     ' error is logged on its own and does not stop the loop.
-                    nRet = vlib.SetRecordFormat(nQtdeE1, 5)
+                    nRet = vlib.SetRecordFormat(nIndexCanal, pvFileFormat.ffWave49)
                     If nRet <> 0 Then
-                        nInt16 = nQtdeE1
-                        MostraStatus(nInt16, "Erro ao setar formato de " &
+                        MostraStatus(nIndexCanal, "Erro ao setar formato de " &
                                      "gravacao como Wave49." &
                                      "nRet " & nRet)
-                        nQtdeE1 = nInt16
                     End If
 
-                    nRet = vlib.EnableInputBuffer(nQtdeE1, 1) 'ASM: Carrega buffer de Entrada com Amostras', 
+                    nRet = vlib.EnableInputBuffer(nIndexCanal, pvEnablePort.epInputBufferEnabled) 'ASM: Carrega buffer de Entrada com Amostras', 
                     If nRet <> 0 Then
-                        nInt16 = nQtdeE1
-                        MostraStatus(nInt16, "Erro ao habilitar amostras " &
+                        MostraStatus(nIndexCanal, "Erro ao habilitar amostras " &
                                      "para a placa." &
                                      "nRet " & nRet)
-                        nQtdeE1 = nInt16
                     End If
                 End If
             Next
@@ -201,40 +172,31 @@ Public Class Form1
     End Sub
 
     Private Sub btnDesativaLogger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDesativaLogger.Click
-        Dim i, nQtdeE1, nRet As Integer
+        Dim i, nIndexCanal, nRet As Integer
 
         For i = 1 To nQtdePlacas 'ASM: Para cada placa ocorre uma config'
 
             ' This must cover the same port range as btnAtivaLogger_Click, or some controls would
             ' be left alive or destroyed twice.
-            For nQtdeE1 = (60 * (i - 1)) + 1 To (60 * (i - 1)) + 1 + 29 'E1'
+            For nIndexCanal = (60 * (i - 1)) + 1 To (60 * (i - 1)) + 1 + 29 'E1'
 
-                nRet = vlib.DestroyLoggerControl(nQtdeE1)
+                nRet = vlib.DestroyLoggerControl(nIndexCanal)
 
                 If nRet <> 0 Then
-                    Dim nInt16 As Int16
-                    nInt16 = nQtdeE1
-                    MostraStatus(nInt16, "Erro ao desativar controle de " &
+                    MostraStatus(nIndexCanal, "Erro ao desativar controle de " &
                                  "gravacao." &
                                  "nRet " & nRet)
-                    nQtdeE1 = nInt16
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = nQtdeE1
-                    MostraStatus(nInt16, "Controle de gravacao *Desativado*")
-                    nQtdeE1 = nInt16
+                    MostraStatus(nIndexCanal, "Controle de gravacao *Desativado*")
                 End If
 
 
                 ' The input buffer is disabled whether or not DestroyLoggerControl succeeded.
-                nRet = vlib.DisableInputBuffer(nQtdeE1)
+                nRet = vlib.DisableInputBuffer(nIndexCanal)
                 If nRet <> 0 Then
-                    Dim nInt16 As Int16
-                    nInt16 = nQtdeE1
-                    MostraStatus(nInt16, "Erro ao habilitar amostras " &
+                    MostraStatus(nIndexCanal, "Erro ao habilitar amostras " &
                                     "para a placa." &
                                     "nRet " & nRet)
-                    nQtdeE1 = nInt16
                 End If
             Next
         Next
@@ -248,9 +210,7 @@ Public Class Form1
         System.IO.File.WriteAllText(System.AppDomain.CurrentDomain.BaseDirectory() & "Log_Entrantes.txt", memEntrantes.Text)
         System.IO.File.WriteAllText(System.AppDomain.CurrentDomain.BaseDirectory() & "Log_Saintes.txt", memSaintes.Text)
 
-        Dim nInt16 As Int16
-        nInt16 = 0
-        MostraStatus(nInt16, "Logs salvos com sucesso no diretorio " &
+        MostraStatus(0, "Logs salvos com sucesso no diretorio " &
             System.AppDomain.CurrentDomain.BaseDirectory)
 
     End Sub
@@ -302,88 +262,56 @@ Public Class Form1
                 ' Code 1 is logged without checking alarmData. The other codes report ON only when
                 ' alarmData is 1 and OFF for any other value.
                 If e.alarmCode = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Escorregamento (problema de sincronismo) - " & e.alarmCode)
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Escorregamento (problema de sincronismo) - " & e.alarmCode)
                 End If
             Case 2
                 If e.alarmData = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto ON")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto ON")
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto OFF")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Alarme remoto OFF")
                 End If
             Case 4
                 If e.alarmData = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme ON")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme ON")
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme OFF")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme OFF")
                 End If
             Case 8
                 If e.alarmData = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 ON")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 ON")
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 OFF")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Indicacao de alarme canal 16 OFF")
                 End If
             Case 16
                 If e.alarmData = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal ON")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal ON")
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal OFF")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Perda de sinal OFF")
                 End If
             Case 32
                 If e.alarmData = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Reservado ON")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Reservado ON")
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Reservado OFF")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Reservado OFF")
                 End If
             Case 64
                 If e.alarmData = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro ON")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro ON")
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro OFF")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de multiquadro OFF")
                 End If
             Case 128
                 If e.alarmData = 1 Then
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro ON")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro ON")
                 Else
-                    Dim nInt16 As Int16
-                    nInt16 = 0
-                    MostraStatus(nInt16, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro OFF")
+                    MostraStatus(0, "(OnE1Alarm) - Placa " & e.card & " ->Sincronismo de quadro OFF")
                 End If
 
         End Select
     End Sub
 
     Private Sub vlib_OnErrorDetected(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnErrorDetectedEvent) Handles vlib.OnErrorDetected
-        Dim nInt16 As Int16
-        nInt16 = 0
-        MostraStatus(nInt16, "(OnErrorDetected) - Erro: " & e.errorCode)
+        MostraStatus(0, "(OnErrorDetected) - Erro: " & e.errorCode)
     End Sub
 
     Private Sub vlib_OnLoggerEvent(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnLoggerEventEvent) Handles vlib.OnLoggerEvent
@@ -391,7 +319,6 @@ Public Class Form1
         Dim sE1, sCallerID, sOper As String
         Dim dtTempo As TimeSpan
         Dim pEst As IntPtr
-        Dim nInt16 As Int16
 
         Select Case e.loggerStatus
 
@@ -436,10 +363,10 @@ Public Class Form1
                 MostraStatus(e.port, "(OnLoggerEvent) - LineReady " & sOper)
 
                 If sOper = "Entrante" Then
-                    MostraStatus1(e.port, sOper & "(OnLoggerEvent) -" &
+                    MostraEntrantes(e.port, sOper & "(OnLoggerEvent) -" &
                                   "(ID: " & sCallerID & ", E1 Nº: " & sE1 & ")")
                 Else
-                    MostraStatus2(e.port, sOper & "(OnLoggerEvent) -" &
+                    MostraSaintes(e.port, sOper & "(OnLoggerEvent) -" &
                                   "(ID: " & sCallerID & ", E1 Nº: " & sE1 & ")")
                 End If
 
@@ -517,7 +444,6 @@ Public Class Form1
         MostraStatus(e.port, "(OnRecordStop) - Parou de gravar")
         nCanaisGravando = nCanaisGravando - 1
         lblCanaisEmGravacao.Text = nCanaisGravando
-        Dim nInt16 As Integer
     End Sub
 
 End Class

@@ -24,11 +24,11 @@ Module Module1
         Mostra(Form1.memStatus, nPorta, sMess)
     End Sub
 
-    Public Sub MostraStatus1(ByRef nPorta As Short, ByVal sMess As String)
+    Public Sub MostraEntrantes(ByRef nPorta As Short, ByVal sMess As String)
         Mostra(Form1.memEntrantes, nPorta, sMess)
     End Sub
 
-    Public Sub MostraStatus2(ByRef nPorta As Short, ByVal sMess As String)
+    Public Sub MostraSaintes(ByRef nPorta As Short, ByVal sMess As String)
         Mostra(Form1.memSaintes, nPorta, sMess)
     End Sub
 
