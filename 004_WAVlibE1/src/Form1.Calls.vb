@@ -103,7 +103,7 @@ Partial Public Class Form1
                         ' The input buffer is enabled before RecordFile, and the stop button
                         ' disables it again. Recording is attempted even when the format or buffer
                         ' call failed.
-                        retorno = vlib.EnableInputBuffer(nPorta, 1)
+                        retorno = vlib.EnableInputBuffer(nPorta, pvEnablePort.epInputBufferEnabled)
                         If retorno <> 0 Then
                             MostraStatus(nPorta, retorno, "Erro ao habilitar InputBuffer")
                         End If
