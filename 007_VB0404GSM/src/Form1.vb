@@ -128,11 +128,11 @@ Public Class Form1
         ' string is copied out. The second argument picks which version is written: 0 for the one
         ' logged as DLL, 1 for OCX.
         pStr = System.Runtime.InteropServices.Marshal.AllocHGlobal(100)
-        nRet = vlib.GetLibVersion(pStr, 0)
+        nRet = vlib.GetLibVersion(pStr, pvTipoVersao.LIB_DLL)
         sVersao = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(pStr)
         MostraStatus(0, "(OnFormLoad) - Versao Lib DLL:" & sVersao)
 
-        nRet = vlib.GetLibVersion(pStr, 1)
+        nRet = vlib.GetLibVersion(pStr, pvTipoVersao.LIB_COM)
         sVersao = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(pStr)
         MostraStatus(0, "(OnFormLoad) - Versao Lib OCX:" & sVersao)
         System.Runtime.InteropServices.Marshal.FreeHGlobal(pStr)
@@ -151,7 +151,7 @@ Public Class Form1
     End Sub
 
     Private Sub btnCriaThread_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCriaThread.Click
-        Dim nRet As Short, nCount As Integer
+        Dim nRet As Short
         Dim nCurrentPort As Integer
 
 #Region "Obtem o numero de portas disponiveis no sistema"
@@ -216,7 +216,7 @@ Public Class Form1
             End If
 
             ' ### GRAVAR UM WAVEULAW -> Thread GSM MODEM GSM não grava em PCM ### 
-            nRet = vlib.SetRecordFormat(nCurrentPort, 0)
+            nRet = vlib.SetRecordFormat(nCurrentPort, pvFileFormat.ffWaveULaw)
             ' Record and play formats are both set to 0 here, before EnableInputBuffer. RecordFile
             ' and PlayFile later rely on them without setting them again.
             If nRet <> 0 Then
@@ -225,14 +225,14 @@ Public Class Form1
             End If
 
             ' ### RETORNAR PARA PCM PARA A AMOSTRAGEM SER DECODIFICADA PARA PCM -> Thread GSM MODEM GSM não grava em PCM ###
-            nRet = vlib.SetPlayFormat(nCurrentPort, 0)
+            nRet = vlib.SetPlayFormat(nCurrentPort, pvFileFormat.ffWaveULaw)
             If nRet <> 0 Then
                 Module1.MostraRetorno(nCurrentPort, nRet, "SetPlayFormat WaveULaw")
                 Exit Sub
             End If
 
             ' #### HABILITA INPUT BUFFER ####
-            nRet = vlib.EnableInputBuffer(nCurrentPort, 1)
+            nRet = vlib.EnableInputBuffer(nCurrentPort, pvEnablePort.epInputBufferEnabled)
             ' Opened last here and closed last in btnDestroiThread_Click, after
             ' DestroyCallProgress.
             If nRet <> 0 Then
@@ -311,7 +311,7 @@ Public Class Form1
         Module1.MostraStatus(e.port, "(OnAfterDial) - Discou com sucesso")
 
         'Habilita supervisao de linha, para poder monitorar atendimento/abandono
-        nRet = vlib.EnableCallProgress(e.port, 1) 'Habilita a supervisao de linha variavel
+        nRet = vlib.EnableCallProgress(e.port, pvTipoCP.cpTypeAll) 'Habilita a supervisao de linha variavel
         If (nRet <> 0) Then Module1.MostraRetorno(e.port, nRet, "(OnAfterDial) - Habilitou supervisao de linha ALL")
 
     End Sub
@@ -420,7 +420,7 @@ Public Class Form1
         If (nRet <> 0) Then MostraRetornoGSM(e.port, nRet, "(OnGSMSignalQuality)")
         ' Example: a reading of "15" gives -113 + 2 * 15 = -83 dBm, and "0" gives -113.
         ' Convert.ToInt16 throws FormatException if the text is not a whole number.
-        txtSignal.Text = CType(-113 + (2 * System.Convert.ToInt16(sSignal)), VariantType).ToString
+        txtSignal.Text = (-113 + (2 * System.Convert.ToInt16(sSignal))).ToString
     End Sub
 
     ''' <summary>
@@ -831,7 +831,7 @@ Public Class Form1
     ''' Runs over every port, not only the one in txtPorta, and without the ready check.
     ''' </summary>
     Private Sub btnListaQtdeSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnListaQtdeSMS.Click
-        Dim nTotal As Short, nRet As Short
+        Dim nRet As Short
         Dim nCurrentPort As Short
 
 #Region "Obtem o numero de portas disponiveis no sistema"
