@@ -54,7 +54,7 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim nVersaoLibOCX As Short
+        Dim nRet As Short
         Dim vLibVersao As String = " "
         Dim pVlibVersao As IntPtr
 
@@ -62,10 +62,10 @@ Public Class Form1
         ' the second. Argument 0 asks for the DLL version and 1 for the OCX version, as the log
         ' text shows.
         pVlibVersao = AllocHGlobal(100)
-        nVersaoLibOCX = vlib.GetLibVersion(pVlibVersao, 0)
+        nRet = vlib.GetLibVersion(pVlibVersao, pvTipoVersao.LIB_DLL)
         vLibVersao = PtrToStringAnsi(pVlibVersao)
         MostraStatus(0, "(OnFormLoad) - Versao Lib DLL:" & vLibVersao)
-        nVersaoLibOCX = vlib.GetLibVersion(pVlibVersao, 1)
+        nRet = vlib.GetLibVersion(pVlibVersao, pvTipoVersao.LIB_COM)
         vLibVersao = PtrToStringAnsi(pVlibVersao)
         MostraStatus(0, "(OnFormLoad) - Versao Lib OCX:" & vLibVersao)
         FreeHGlobal(pVlibVersao)
@@ -112,18 +112,18 @@ Public Class Form1
                 Exit Sub
             End If
             'Seta formato de gravacao de arquivos
-            nRet = vlib.SetRecordFormat(iGlobal, 0)
+            nRet = vlib.SetRecordFormat(iGlobal, pvFileFormat.ffWaveULaw)
             If nRet <> 0 Then
                 MostraRetorno(iGlobal, nRet, "SetRecordFormat WaveULaw")
                 Exit Sub
             End If
             'Seta formato de reprodução de arquivos
-            nRet = vlib.SetPlayFormat(iGlobal, 0)
+            nRet = vlib.SetPlayFormat(iGlobal, pvFileFormat.ffWaveULaw)
             If nRet <> 0 Then
                 MostraRetorno(iGlobal, nRet, "SetPlayFormat WaveULaw")
                 Exit Sub
             End If
-            nRet = vlib.EnableInputBuffer(iGlobal, 1)
+            nRet = vlib.EnableInputBuffer(iGlobal, pvEnablePort.epInputBufferEnabled)
             If nRet <> 0 Then
                 MostraRetorno(iGlobal, nRet, "EnableInputBuffer")
                 Exit Sub
@@ -179,7 +179,7 @@ Public Class Form1
 
         ' Call progress is enabled only after a dial completes. btnDesligar disables it again
         ' after hanging up.
-        erro = vlib.EnableCallProgress(e.port, 1)
+        erro = vlib.EnableCallProgress(e.port, pvTipoCP.cpTypeAll)
         If erro <> 0 Then
             MostraRetorno(e.port, erro, "(OnAfterDial) - Habilitou supervisao de linha ALL")
         End If
@@ -315,8 +315,8 @@ Public Class Form1
         ' Converts the reported level to dBm as -113 plus 2 per step, shown beside the "dBm"
         ' label; for example, a reading of 15 gives -113 + 30 = -83. Convert.ToInt16 throws if the
         ' buffer text is not a plain integer.
-        Dim erro1 As VariantType = (-113 + (2 * Convert.ToInt16(bufferRetorno)))
-        txtSignal.Text = erro1.ToString
+        Dim nSinal As Integer = (-113 + (2 * Convert.ToInt16(bufferRetorno)))
+        txtSignal.Text = nSinal.ToString
     End Sub
 
     Private Sub vlib_OnGSMSIM(ByVal sender As Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnGSMSIMEvent) Handles vlib.OnGSMSIM
@@ -459,7 +459,6 @@ Public Class Form1
     End Sub
 
     Private Sub vlib_OnPlayStop(ByVal sender As Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnPlayStopEvent) Handles vlib.OnPlayStop
-        Dim nRet As Short
 
         ' Status values outside 0 to 3 log nothing.
         Select Case e.stopStatus
@@ -481,7 +480,6 @@ Public Class Form1
     End Sub
 
     Private Sub vlib_OnRecordStop(ByVal sender As Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnRecordStopEvent) Handles vlib.OnRecordStop
-        Dim nRet As Short
         ' As in OnPlayStop, status values outside 0 to 3 log nothing.
         Select Case e.stopStatus
             Case 0
