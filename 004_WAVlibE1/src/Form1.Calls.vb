@@ -710,19 +710,19 @@ Partial Public Class Form1
 
 
     Private Sub tmrDebug_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrDebug.Tick
-        Dim objRandom As System.Random = New System.Random()
-        Dim objRandomChanel As System.Random = New System.Random()
-        Dim iRand As Integer
-        Dim iRandChannel As Integer
+        Dim objRandomPorta As System.Random = New System.Random()
+        Dim objRandomComando As System.Random = New System.Random()
+        Dim iRandPorta As Integer
+        Dim iRandComando As Integer
         If chkDebugErro.Checked = True Then
             ' Next(1, 30) yields 1 to 29, since the upper bound is excluded, and that value is
             ' used as the port. Two Random objects made in the same instant get the same
             ' time-based seed in .NET Framework.
-            iRand = objRandom.Next(1, 30)
-            iRandChannel = objRandomChanel.Next(1, 1000)
+            iRandPorta = objRandomPorta.Next(1, 30)
+            iRandComando = objRandomComando.Next(1, 1000)
             ' "And 13" keeps only bits 0, 2 and 3, so the command is one of 0, 1, 4, 5, 8, 9, 12
             ' or 13; 1000 And 13 gives 8. Commands are sent only while the debug box is checked.
-            vlib.SendR2Command(CShort(iRand), iRandChannel And 13)
+            vlib.SendR2Command(CShort(iRandPorta), iRandComando And 13)
         End If
 
     End Sub
